@@ -48,7 +48,7 @@ Public Class ApplicationLauncher
     ''' <summary>
     ''' Start le process correspondant à l'exécutable.
     ''' </summary>
-    Public Sub launch()
+    Public Overrides Sub launch()
         ' File.Exists also returns False for a null or empty path, so a launcher without an
         ' executable shows the error message and starts nothing.
         If (IO.File.Exists(mExecutable)) Then

@@ -18,7 +18,7 @@ Public Class MenuApp
 	Public Declare Function GetDeviceCaps Lib "Gdi32.dll" (ByVal hDC As IntPtr, ByVal nIndex As Integer) As Integer
 	Public Declare Function CreateDC Lib "Gdi32.dll" (ByVal lpszDriver As String, ByVal lpszDeviceName As String, ByVal lpszOutput As String, ByVal devMode As IntPtr) As IntPtr
 
-	Private Const LOGPIXELSX As Integer = 96
+	Private Const LOGPIXELSX As Integer = 88
 	Private Const SmallFont As Integer = 96
 	''' <summary>
 	''' Asks the display device context for the given GetDeviceCaps index.
@@ -84,7 +84,7 @@ Public Class MenuApp
 		' skipped.
 		If ouverture Then
 			On Error Resume Next
-			Dim DPICurrent As Integer = DPI(SmallFont)
+			Dim DPICurrent As Integer = DPI(LOGPIXELSX)
 			Dim j As Integer
 			For j = 0 To Me.Controls.Count - 1
 				Me.Controls(j).Font = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - (Me.Controls(j).Font.Size / DPICurrent * (DPICurrent - 96)))
