@@ -109,6 +109,24 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub StartApplication_StartsTheQuoteCalculator()
+        Dim form = Menu(0)
+        CType(Applications(form)(1).Controls(2), Button).PerformClick()
+        Dim limite = Date.Now.AddSeconds(30)
+        Dim calculateur As String = Nothing
+        While calculateur Is Nothing AndAlso Date.Now < limite
+            Threading.Thread.Sleep(200)
+            calculateur = Directory.GetDirectories("/proc").Select(Function(d) Path.GetFileName(d)).FirstOrDefault(
+                Function(pid) pid.All(AddressOf Char.IsDigit) AndAlso File.Exists("/proc/" & pid & "/cmdline") AndAlso File.ReadAllText("/proc/" & pid & "/cmdline").Contains("CotationBRIMETRO.exe"))
+        End While
+        Assert.NotNull(calculateur)
+        Dim processus = Process.GetProcessById(CInt(calculateur))
+        Threading.Thread.Sleep(3000)
+        Assert.False(processus.HasExited)
+        processus.Kill()
+    End Sub
+
+    <Fact>
     Public Sub Forms_OneTabPerTable_MissingPdfIsReported()
         Dim form = Menu(1)
         form.btnFormulaire.PerformClick()
