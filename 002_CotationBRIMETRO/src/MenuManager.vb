@@ -214,7 +214,7 @@ Module MenuManager
     ''' devise), dont la valeur est dans la colonne Valeur de leur liste.
     ''' </summary>
     Public Sub MettreFormat(ByVal Info As Donnees)
-        Dim culture As CultureInfo = CType(CultureInfo.GetCultureInfo("fr-CA").Clone(), CultureInfo)
+        Dim culture As CultureInfo = CType(CultureInfo.InvariantCulture.Clone(), CultureInfo)
         With culture.NumberFormat
             .NumberDecimalSeparator = ValeurFormat(ControleID.FormatDecimal, My.Settings.InfoDecimal)
             .CurrencyDecimalSeparator = .NumberDecimalSeparator

@@ -26,9 +26,10 @@ Partial Public Class frmMenu
             If CLng(txtDepot.Text) < InfoTaux.BandeDebut And [Interne] = False Then
                 MsgBox("Le dépôt doit être supérieur à " & FaireFormatTextBox(InfoTaux.BandeDebut, True, 0, False) & ".", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
                 ' The reset value continues into the Select below and becomes the stored amount
-                ' for that term.
-                txtDepot.Text = FaireFormatTextBox(InfoTaux.BandeDebut, True, 0, False)
+                ' for that term. Focus comes first: the Enter it raises puts the stored amount in
+                ' the box.
                 txtDepot.Focus()
+                txtDepot.Text = FaireFormatTextBox(InfoTaux.BandeDebut, True, 0, False)
             End If
         End If
 

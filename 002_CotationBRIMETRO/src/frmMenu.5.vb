@@ -31,7 +31,8 @@ Partial Public Class frmMenu
 
 
             ' Runs before Rapport.Run, so the buyback amounts are computed before the report is
-            ' built.
+            ' built, from the data and rates handed to the reports.
+            MettreInfo(InfoDonnees, InfoTaux)
             CalculManager.Rachat(InfoDonnees, False)
 
             ProgBarRapport.Value = 40
