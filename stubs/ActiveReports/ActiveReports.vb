@@ -13,10 +13,7 @@ Imports System.Text.RegularExpressions
 
 Namespace DDCssLib
     Public Class StyleSheetRule
-        Public ReadOnly Name As String
-
         Public Sub New(text As String, name As String, Optional parent As String = Nothing)
-            Me.Name = name
         End Sub
     End Class
 End Namespace
@@ -24,9 +21,7 @@ End Namespace
 Namespace DataDynamics.ActiveReports.Document
 
     Public Enum PageOrientation
-        [Default]
         Portrait
-        Landscape
     End Enum
 
     ''' <summary>A text placed on a page, in inches from the top left corner of the paper.</summary>
@@ -71,22 +66,16 @@ End Namespace
 Namespace DataDynamics.ActiveReports
 
     Public Enum GroupKeepTogether
-        None
         FirstDetail
         All
     End Enum
 
     Public Enum RepeatStyle
-        None
         OnPage
-        OnColumn
-        OnPageIncludeNoDetail
         All
     End Enum
 
     Public Enum ShapeType
-        Rectangle
-        Ellipse
         RoundRect
     End Enum
 
@@ -424,8 +413,6 @@ End Namespace
 Namespace DataDynamics.ActiveReports.Export.Pdf
 
     Public Enum ImageQuality
-        Lowest
-        Medium
         Highest
     End Enum
 

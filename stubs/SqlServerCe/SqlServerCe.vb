@@ -19,18 +19,8 @@ Namespace System.Data.SqlServerCe
             Inner = New SqliteConnection(connectionString.Replace("|DataDirectory|", dossier).Replace("\", Path.DirectorySeparatorChar))
         End Sub
 
-        Public ReadOnly Property State As ConnectionState
-            Get
-                Return Inner.State
-            End Get
-        End Property
-
         Public Sub Open()
             Inner.Open()
-        End Sub
-
-        Public Sub Close()
-            Inner.Close()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
