@@ -92,7 +92,7 @@ Module CalculManager
                                     ' run pay the minimum, and indexing stops.
                                     Info.TypeVers = TypeVersID.Minimum
                                 End If
-                                If Info.Rente > Calcul.Maximum Then
+                                If Calcul.Versement > Calcul.Maximum Then
                                     ' Only FRV is capped here. For BRIMETRO, CalculMinMax leaves
                                     ' Maximum at zero.
                                     Calcul.Versement = Calcul.Maximum

@@ -341,6 +341,15 @@ Public Class CotationTests
         Dim brimetro = CalculManager.Rachat(Cotation(TypeProduitID.BRIMETRO), True)
         Assert.Equal(338.79D, brimetro.Minimum)
         Assert.Equal(0D, brimetro.Maximum)
+        ' A specified FRV payment indexed at 3 % is held to each year's maximum.
+        Dim indexe = Cotation(TypeProduitID.FRV)
+        indexe.TypeVers = TypeVersID.Specifie : indexe.Rente = 600 : indexe.Index = True : indexe.PourcIndex = 0.03D
+        CalculManager.Rachat(indexe, False)
+        Dim lu As New DataSet
+        Call New System.Data.SqlServerCe.SqlCeDataAdapter("SELECT VersMs, MaxMs FROM DonneesIllust WHERE MaxMs > 0 ORDER BY Annee", connection).Fill(lu, "t")
+        Dim annees = lu.Tables(0).Rows.Cast(Of DataRow).ToList()
+        Assert.Equal(600.0, CDbl(annees(0)("VersMs")))
+        Assert.All(annees, Sub(annee) Assert.InRange(CDbl(annee("VersMs")), 0.0, CDbl(annee("MaxMs"))))
     End Sub
 
     <Fact>
