@@ -173,12 +173,11 @@ Module MenuManager
     ''' garde que les premiers (2 : types de versement sans le Maximum).
     ''' </summary>
     Public Function LoadCbo(ByVal Quoi As ControleID, ByVal Nombre As Integer) As DataTable
-        Dim cmd As New SqlCeCommand("SELECT CodeID, Nom FROM Liste WHERE Controle = @Controle ORDER BY CodeID LIMIT @Nombre", connection)
+        Dim cmd As New SqlCeCommand("SELECT CodeID, Nom FROM Liste WHERE Controle = @Controle ORDER BY CodeID", connection)
         cmd.Parameters.Add(New SqlCeParameter("@Controle", CInt(Quoi)))
-        cmd.Parameters.Add(New SqlCeParameter("@Nombre", IIf(Nombre > 0, Nombre, -1)))
         Dim table As DataTable = NouvelleListe()
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
-        While reader.Read()
+        While (Nombre <= 0 OrElse table.Rows.Count < Nombre) AndAlso reader.Read()
             table.Rows.Add(reader.GetInt32(0), reader.GetString(1))
         End While
         Return table
