@@ -163,6 +163,7 @@ Public Class MenuTests
         Assert.Equal("http://www.exemplia.example/", fenetre.LinkLbl2.Links(0).LinkData)
         Assert.Equal({"Nouveaux taux BRIMETRO", "Nouveaux formulaires"}, fenetre.LBox1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         Assert.Equal("Télécharger", fenetre.cmd1.Text)
+        Assert.InRange(fenetre.cmd1.Bottom, 0, fenetre.ClientSize.Height)
         ' A link whose data was "vide" opens nothing; under Mono an http address cannot be opened here.
         Appel(fenetre, "LinkLabel1_LinkClicked", fenetre.LinkLbl1, New LinkLabelLinkClickedEventArgs(New LinkLabel.Link(0, 0, "")))
         Assert.True(fenetre.IsDisposed)
