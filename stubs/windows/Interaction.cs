@@ -56,7 +56,7 @@ namespace InstallNewVersion
 				string name = Win32Process.NameOf(running.Id);
 				if (name != null && names.Exists(pattern => pattern.IsMatch(name)))
 				{
-					found.Add(new Win32Process(running.Id, name));
+					found.Add(new Win32Process(running.Id));
 				}
 			}
 			return found;
@@ -67,13 +67,10 @@ namespace InstallNewVersion
 	{
 		private readonly int processId;
 
-		public Win32Process(int ProcessId, string Name)
+		public Win32Process(int ProcessId)
 		{
 			processId = ProcessId;
-			this.Name = Name;
 		}
-
-		public string Name { get; private set; }
 
 		// What Windows shows as the name: the program's file name, that of the .exe for a Mono program.
 		internal static string NameOf(int ProcessId)
