@@ -174,6 +174,8 @@ Public Class Updater
         Try
             proc = Process.Start(startInfo)
         Catch ex As Exception
+            ' An installer that cannot start is an error, not a process to wait for.
+            Throw New UpdaterException(ex.Message)
         End Try
         Return proc
     End Function
@@ -301,10 +303,11 @@ Public Class Updater
                               ByVal Taille As Long)
         Dim bBuff(999) As Byte
         Dim str_W As New FileStream(Filename, FileMode.Create)
+        Dim sresponse As WebResponse = Nothing
         Try
             Dim iBytesRead As Integer
             Dim srequest As WebRequest = WebRequest.Create(sURL)
-            Dim sresponse As WebResponse = srequest.GetResponse
+            sresponse = srequest.GetResponse
             Dim str_R As Stream =
             sresponse.GetResponseStream()
             pProgress.Maximum = Taille
@@ -319,10 +322,12 @@ Public Class Updater
             Loop While Not iBytesRead = 0
             pProgress.Value = pProgress.Maximum
             str_R.Close()
-            str_W.Close()
-            sresponse.Close()
         Catch
-            MsgBox(Err.Description)
+            ' A failed download goes to the caller as an error, not as a whole file.
+            Throw New UpdaterException(Err.Description)
+        Finally
+            str_W.Close()
+            If sresponse IsNot Nothing Then sresponse.Close()
         End Try
     End Sub
 
