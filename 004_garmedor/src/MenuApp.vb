@@ -17,6 +17,7 @@ Public Class MenuApp
 
 	Public Declare Function GetDeviceCaps Lib "Gdi32.dll" (ByVal hDC As IntPtr, ByVal nIndex As Integer) As Integer
 	Public Declare Function CreateDC Lib "Gdi32.dll" (ByVal lpszDriver As String, ByVal lpszDeviceName As String, ByVal lpszOutput As String, ByVal devMode As IntPtr) As IntPtr
+	Public Declare Function DeleteDC Lib "Gdi32.dll" (ByVal hDC As IntPtr) As Boolean
 
 	Private Const LOGPIXELSX As Integer = 88
 	Private Const SmallFont As Integer = 96
@@ -28,6 +29,7 @@ Public Class MenuApp
 
 		hDC = CreateDC("DISPLAY", Nothing, Nothing, IntPtr.Zero)
 		DPI = GetDeviceCaps(hDC, logPixelOrientation)
+		DeleteDC(hDC)
 	End Function
 
 	Private Control_Formulaire As New CtrFormulaire
@@ -90,6 +92,7 @@ Public Class MenuApp
 				Me.Controls(j).Font = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - (Me.Controls(j).Font.Size / DPICurrent * (DPICurrent - 96)))
 			Next
 			ouverture = False
+			On Error GoTo 0
 		End If
 
 
@@ -279,19 +282,21 @@ Public Class MenuApp
 		If File.Exists(fichier) Then
 
 			reader = New StreamReader(fichier)
+			Try
+				Dim settings As New XmlReaderSettings()
+				settings.DtdProcessing = DtdProcessing.Prohibit
+				settings.XmlResolver = Nothing
+				Save.ReadXml(XmlReader.Create(reader, settings))
 
-			Dim settings As New XmlReaderSettings()
-			settings.DtdProcessing = DtdProcessing.Prohibit
-			settings.XmlResolver = Nothing
-			Save.ReadXml(XmlReader.Create(reader, settings))
+				db = Save.Tables("Langue")
 
-			db = Save.Tables("Langue")
-
-			My.Settings.Langue = db.Rows(0).Item("Index")
-			My.Settings.ActiveUpdate = db.Rows(0).Item("Update")
-			My.Settings.test = db.Rows(0).Item("Test")
-			db = Nothing
-			reader.Close()
+				My.Settings.Langue = db.Rows(0).Item("Index")
+				My.Settings.ActiveUpdate = db.Rows(0).Item("Update")
+				My.Settings.test = db.Rows(0).Item("Test")
+				db = Nothing
+			Finally
+				reader.Close()
+			End Try
 
 
 		End If

@@ -1,6 +1,7 @@
 /* Stand-in for Windows' Gdi32.dll (the display device), which Mono cannot load here: a display
-   device context whose GetDeviceCaps answers 96 pixels per inch, the Windows default. Built by
-   gdi32.targets into libGdi32.so beside each program, where Mono looks for "Gdi32.dll". */
+   device context whose GetDeviceCaps answers 96 pixels per inch, the Windows default, and that
+   DeleteDC releases. Built by gdi32.targets into libGdi32.so beside each program, where Mono
+   looks for "Gdi32.dll". */
 #include <stdint.h>
 
 #define LOGPIXELSX 88
@@ -18,4 +19,9 @@ int GetDeviceCaps(void *hdc, int index)
     if (hdc == &display && (index == LOGPIXELSX || index == LOGPIXELSY))
         return 96;
     return 0;
+}
+
+int DeleteDC(void *hdc)
+{
+    return hdc == &display;
 }
