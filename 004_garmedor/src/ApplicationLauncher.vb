@@ -83,9 +83,8 @@ Public Class ApplicationLauncher
 
         Dim launcher As ApplicationLauncher = CType(other, ApplicationLauncher)
 
-        ' The shared String.Equals is used for the working directory so that two Nothing
-        ' values compare as equal.
-        If ((Me.mExecutable.Equals(launcher.executable)) AndAlso (String.Equals(Me.mWorkingDir, launcher.workingDir))) Then
+        ' The shared String.Equals is used so that two Nothing values compare as equal.
+        If ((String.Equals(Me.mExecutable, launcher.executable)) AndAlso (String.Equals(Me.mWorkingDir, launcher.workingDir))) Then
             Return True
         End If
 
@@ -118,8 +117,8 @@ Public Class ApplicationLauncher
     ''' </summary>
     ''' <returns>Code de hachage de l'objet.</returns>
     Public Overrides Function GetHashCode() As Integer
-        ' Only the executable is hashed. Launchers that are equal always share the executable,
-        ' so equal objects keep equal hash codes.
-        Return Me.mExecutable.GetHashCode()
+        ' Only the executable is hashed, Nothing as 0. Launchers that are equal always share the
+        ' executable, so equal objects keep equal hash codes.
+        Return If(Me.mExecutable Is Nothing, 0, Me.mExecutable.GetHashCode())
     End Function
 End Class

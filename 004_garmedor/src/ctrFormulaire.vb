@@ -12,9 +12,9 @@ Public Class CtrFormulaire
         Dim ReadXmlPath As String = Chemin & "\Formulaires.xml"
 
         If File.Exists(ReadXmlPath) Then
-            Dim str As New StreamReader(ReadXmlPath)
-
-            TableFormulaire.ReadXml(str)
+            Using str As New StreamReader(ReadXmlPath)
+                TableFormulaire.ReadXml(str)
+            End Using
             Texte = IIf(My.Settings.Langue = 1, "Texte_En", "Texte_FR")
 
             Dim NV As Integer = TableFormulaire.Tables.Count
