@@ -66,7 +66,9 @@ Public Class Mise_A_Jour
 
                         Me.Text = IIf(My.Settings.Langue = 1, UpdateAdd.TexteEn, UpdateAdd.Texte)
                     Else
-                        Me.Visible = False
+                        ' Hiding during Load would be undone by Show, so the window closes once
+                        ' shown, and its FormClosed enables MenuApp again.
+                        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                     End If
 
                 Case "texte1"
