@@ -7,7 +7,7 @@ Module CalculManager
     ''' </summary>
     Public TableFacteur As DataTable
     ''' <summary>
-    ''' Calcul.initialise sets this to False when slot 6 is chosen.
+    ''' Calcul.initialise sets this to False when slot 6 is chosen, and back to True otherwise.
     ''' </summary>
     Public AvecPenaliteRachat As Boolean = True
 
@@ -106,8 +106,10 @@ Module CalculManager
                             IDChiffre = IDChiffre + 1
                     End Select
                     'Calcule de la valeur sans pénalité
+                    ' Without the penalty every payment of the year is penalty-free: twelve in
+                    ' monthly mode.
                     If Not AvecPenaliteRachat Then
-                        Calcul.SansPenalite = Calcul.Versement
+                        Calcul.SansPenalite = Calcul.Versement * MaxBoucle
                     End If
                     Retrait1erJUL = False
                 End If
@@ -146,7 +148,9 @@ Module CalculManager
 
                 '1. Soustraire les retraits égaux au montant de la prime
                 '- Boucle sur les jours
-                If Calcul.Versement > 0 Then
+                ' The days are walked in a year without payment too (before the payment start), so
+                ' that deposits renew and count down their term.
+                If Calcul.Versement > 0 Or Calcul.InfoCert.Rows.Count > 0 Then
                     For Jour As Integer = BoucleMois_Du To BoucleMois_Au
                         ' DateSerial rolls days past January into later months, so day 74 is March
                         ' 15 in a non-leap year.
@@ -183,7 +187,7 @@ Module CalculManager
                         End If
 
                         'On vérifie si le jour correspond au jour du 1er juillet et si la fréquence du versement correspond à la sélection
-                        If DateTemp.Day = Info.DateVers.Day And CBool(IIf(MaxBoucle = 1, IIf(DateTemp.Month = Info.DateVers.Month, True, False), True)) Then
+                        If Calcul.Versement > 0 And DateTemp.Day = Info.DateVers.Day And CBool(IIf(MaxBoucle = 1, IIf(DateTemp.Month = Info.DateVers.Month, True, False), True)) Then
                             'Obtenir les versements annuels à demander
                             Dim Versement As Decimal = Calcul.Versement
                             DepotAcco = 0
@@ -544,10 +548,9 @@ Module CalculManager
 
             'Insérer les données dans la Table
             Dim iDepot As Integer = 1
-            ' Choosing slot 6 excludes the other slots and turns the penalty off. Nothing here
-            ' sets it back to True.
+            ' Choosing slot 6 excludes the other slots and turns the penalty off for this run.
             Dim MaxBoucle As Integer = IIf(InfoDonnee.Depot_Cond(6) = True, 6, 1)
-            If InfoDonnee.Depot_Cond(6) = True Then AvecPenaliteRachat = False
+            AvecPenaliteRachat = Not InfoDonnee.Depot_Cond(6)
             For iCert As Integer = MaxBoucle To 6
                 ' Empty slots are skipped, so NoCert numbers run consecutively over the loaded
                 ' deposits only.

@@ -355,20 +355,25 @@ Public Class CotationTests
     <Fact>
     Public Sub Rachat_PaymentsAbovePenaltyFreeShareCostThePenalty()
         CalculManager.LoadTableFacteur()
-        Dim soldes = Function(penalite As Decimal)
+        Dim soldes = Function(penalite As Decimal, terme As Integer, debut As Date)
                          Dim donnees = Cotation(TypeProduitID.BRIMETRO)
-                         donnees.Depot_Cond(1) = False : donnees.Depot_Cond(5) = True : donnees.Depot_Mont(5) = 100000 : donnees.Depot_Int(5) = 0.04D
-                         donnees.TypeVers = TypeVersID.Specifie : donnees.Rente = 2000 : donnees.PourcPenalite = penalite
+                         donnees.Depot_Cond(1) = False : donnees.Depot_Cond(terme) = True : donnees.Depot_Mont(terme) = 100000 : donnees.Depot_Int(terme) = 0.04D
+                         donnees.TypeVers = TypeVersID.Specifie : donnees.Rente = 2000 : donnees.PourcPenalite = penalite : donnees.DateVers = debut
                          CalculManager.Rachat(donnees, False)
                          Dim lu As New DataSet
                          Call New System.Data.SqlServerCe.SqlCeDataAdapter("SELECT Annee, Solde, VersMs FROM DonneesIllust ORDER BY Annee", connection).Fill(lu, "t")
                          Return lu.Tables(0)
                      End Function
-        Dim sansPenalite = soldes(0)
-        Dim avecPenalite = soldes(0.02D)
+        Dim ecart = Function(terme As Integer, debut As Date, annee As Integer) CDbl(soldes(0, terme, debut).Rows(annee)("Solde")) - CDbl(soldes(0.02D, terme, debut).Rows(annee)("Solde"))
+        ' The variable deposit is penalty-free on every monthly payment of the year.
+        Assert.InRange(ecart(6, #1/1/2026#, 2), 0.0, 1.0)
+        Dim sansPenalite = soldes(0, 5, #1/1/2026#)
+        Dim avecPenalite = soldes(0.02D, 5, #1/1/2026#)
         Assert.Equal(2000.0, CDbl(avecPenalite.Rows(1)("VersMs")))
         Assert.Equal(CDbl(sansPenalite.Rows(1)("Solde")), CDbl(avecPenalite.Rows(1)("Solde")))
         ' 24 000 $ paid in 2026 against a penalty-free 10 % of the balance: the rest carries 2 % a remaining year.
         Assert.InRange(CDbl(sansPenalite.Rows(2)("Solde")) - CDbl(avecPenalite.Rows(2)("Solde")), 1000.0, 1400.0)
+        ' A 1-year deposit renews in 2026, before payments start in 2027, so the 2028 payments still pay a year's penalty.
+        Assert.InRange(ecart(1, #1/1/2027#, 4) - ecart(1, #1/1/2027#, 3), 250.0, 450.0)
     End Sub
 End Class
