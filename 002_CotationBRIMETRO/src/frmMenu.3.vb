@@ -19,6 +19,17 @@ Partial Public Class frmMenu
         Dim OldValeurLng As Long = 0
         Dim OldValeurDec As Decimal = 0
 
+        ' In a deposit box (a digit after "txt"), text that is not a number puts the stored amount
+        ' back, before any check reads the amount.
+        If Char.IsDigit(NomTxt(3)) Then
+            'S'il y a du texte dans le montant, va chercher la valeur; sinon, mettre 0
+            If txtDepot.Text = "" Then txtDepot.Text = "0"
+            If Not IsNumeric(txtDepot.Text) Then
+                MsgBox("Entrez un chiffre de format valide.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
+                txtDepot.Text = InfoDonnees.Depot_Mont(CInt(NomTxt.Substring(3, 1))).ToString
+            End If
+        End If
+
         ' Only the five fixed terms are held to the band minimum; the variable deposit and the
         ' other boxes are not. Interne skips this check.
         If NomTxt = "txt1an" Or NomTxt = "txt2ans" Or NomTxt = "txt3ans" Or NomTxt = "txt4ans" Or NomTxt = "txt5ans" Then
@@ -84,9 +95,9 @@ Partial Public Class frmMenu
                 txtDepot.Text = FaireFormatTextBox(InfoDonnees.Rente, True, 2, False)
 
             Case "txtTauxVar" 'Taux variable
-                ' An empty box restores the current rate instead of zero.
-                If txtDepot.Text = "" Then txtDepot.Text = (InfoDonnees.Depot_Int(6) * 100).ToString
-                If InfoDonnees.Depot_Int(6) <> CDec(txtDepot.Text) Then
+                ' An empty box, or one that holds no number, restores the current rate instead of zero.
+                If Not IsNumeric(txtDepot.Text) Then txtDepot.Text = (InfoDonnees.Depot_Int(6) * 100).ToString
+                If InfoDonnees.Depot_Int(6) <> Math.Round(CDec(txtDepot.Text) / 100, 4) Then
                     OldValeurDec = InfoDonnees.Depot_Int(6)
                     ' The box holds a percentage and the stored rate a fraction rounded to four
                     ' places, so 5.25 is stored as 0.0525.
@@ -97,9 +108,9 @@ Partial Public Class frmMenu
                 txtDepot.Text = FaireFormatTextBox(InfoDonnees.Depot_Int(6), True, 2, True)
 
             Case "txtIndex" 'Pourc. d'indexation
-                If txtDepot.Text = "" Then txtDepot.Text = (InfoDonnees.PourcIndex * 100).ToString
+                If Not IsNumeric(txtDepot.Text) Then txtDepot.Text = (InfoDonnees.PourcIndex * 100).ToString
                 ' The index percentage takes part in no total, so no recalculation follows.
-                If InfoDonnees.PourcIndex <> CDec(txtDepot.Text) Then
+                If InfoDonnees.PourcIndex <> Math.Round(CDec(txtDepot.Text) / 100, 4) Then
                     OldValeurDec = InfoDonnees.PourcIndex
                     InfoDonnees.PourcIndex = Math.Round(CDec(txtDepot.Text) / 100, 4)
                 End If
@@ -108,8 +119,6 @@ Partial Public Class frmMenu
             Case Else
                 'Obtient l'index du montant.
                 Index = CInt(NomTxt.Substring(3, 1))
-                'S'il y a du texte dans le montant, va chercher la valeur; sinon, mettre 0
-                If txtDepot.Text = "" Then txtDepot.Text = "0"
                 If InfoDonnees.Depot_Mont(Index) <> CLng(txtDepot.Text) Then
                     'Sauvegarder un ancien montant
                     OldValeurLng = InfoDonnees.Depot_Mont(Index)

@@ -130,7 +130,9 @@ Public Class CotationTests
             Saisir(form, form.txt1an, "1000")
             Assert.Equal(25000, Info(form).Depot_Mont(1))
             Saisir(form, form.txt1an, "3000000")
-            Assert.Equal({"Le dépôt doit être supérieur à " & Argent(25000) & ".", "Un montant supérieur à " & Argent(2000000) & " requiert une cotation du siège social."}, boites.Texts)
+            Saisir(form, form.txt1an, "")
+            Assert.Equal({"Le dépôt doit être supérieur à " & Argent(25000) & ".", "Un montant supérieur à " & Argent(2000000) & " requiert une cotation du siège social.",
+                          "Le dépôt doit être supérieur à " & Argent(25000) & "."}, boites.Texts)
         End Using
         Assert.Equal(25000, Info(form).Depot_Mont(1))
         Assert.Equal(Argent(25000), form.txtDepotTot.Text)
@@ -139,6 +141,12 @@ Public Class CotationTests
         Assert.False(form.chk1an.Enabled)
         Saisir(form, form.txt6Var, "50000")
         Saisir(form, form.txtTauxVar, "5")
+        Using boites As New Dialogs
+            ' Pasted text that is not a number leaves the stored amount and rate as they were.
+            Saisir(form, form.txt6Var, "abc")
+            Saisir(form, form.txtTauxVar, "x")
+            Assert.Equal({"Entrez un chiffre de format valide."}, boites.Texts)
+        End Using
         Assert.Equal(0.05D, Info(form).Depot_Int(6))
         Assert.Equal(50000, Info(form).DepotTot)
     End Sub
