@@ -96,9 +96,9 @@ Module MenuManager
         Public Depot_Int As List(Of Decimal)
 
         ''' <summary>
-        ''' Valeurs d'une nouvelle cotation : client de 65 ans, émission aujourd'hui (le 28 au plus),
-        ''' versements mensuels minimums dès le mois suivant, aucun dépôt. Les taux (pénalités et
-        ''' dépôt variable) sont gardés.
+        ''' Valeurs d'une nouvelle cotation : client de 65 ans, émission aujourd'hui (le 1er du mois
+        ''' suivant après le 28), versements mensuels minimums dès le mois suivant, aucun dépôt. Les
+        ''' taux (pénalités et dépôt variable) sont gardés.
         ''' </summary>
         Public Sub Initialise()
             Nom = ""
@@ -112,7 +112,7 @@ Module MenuManager
             DDNCalcul = DDN
             TypeProduit = TypeProduitID.BRIMETRO
             TypeVers = TypeVersID.Minimum
-            Emission = DateSerial(Now.Year, Now.Month, Math.Min(Now.Day, 28))
+            Emission = If(Now.Day > 28, DateSerial(Now.Year, Now.Month + 1, 1), Now.Date)
             DateVers = DateSerial(Emission.Year, Emission.Month + 1, 1)
             Frequence = FrequenceID.Mensuelle
             Index = False

@@ -60,9 +60,10 @@ Partial Public Class frmMenu
                         CTRL.Focus()
                     ElseIf CTRL.Value > Now.AddDays(30).Date And Not Interne Then
                         MsgBox("La garantie de taux est de 30 jours.", vbExclamation + vbOKOnly)
-                        ' Past the 30-day limit the date is clamped to the limit instead of
-                        ' restored, so Emission is updated and the payment recalculated.
-                        CType(sender, NouveauDateTimePicker.DateTimePicker).Value = Now.AddDays(30).Date
+                        ' Past the 30-day limit the date is clamped to the limit, or to the 28th
+                        ' before it, instead of restored, so Emission is updated and the payment
+                        ' recalculated.
+                        CType(sender, NouveauDateTimePicker.DateTimePicker).Value = DateSerial(Now.AddDays(30).Year, Now.AddDays(30).Month, Math.Min(Now.AddDays(30).Day, 28))
                         InfoDonnees.Emission = CTRL.Value
                         EffectueDebutVers = True
                         CTRL.Focus()
@@ -71,6 +72,9 @@ Partial Public Class frmMenu
                         ' Day 28 exists in every month, so this DateSerial never rolls into the
                         ' next month.
                         CType(sender, NouveauDateTimePicker.DateTimePicker).Value = DateSerial(CTRL.Value.Year, CTRL.Value.Month, 28)
+                        ' From the 29th of this month on, that 28th is past: the next 1st is the
+                        ' first day allowed.
+                        If CTRL.Value < Now.Date And Not Interne Then CTRL.Value = DateSerial(CTRL.Value.Year, CTRL.Value.Month + 1, 1)
                         InfoDonnees.Emission = CTRL.Value
                         EffectueDebutVers = True
                         CTRL.Focus()

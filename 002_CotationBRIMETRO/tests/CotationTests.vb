@@ -190,7 +190,8 @@ Public Class CotationTests
             Assert.Equal(ddn, Info(form).DDN)
             Dater(form, form.dtpEmission, Now.Date.AddDays(-1))
             Dater(form, form.dtpEmission, Now.Date.AddDays(40))
-            Assert.Equal(Now.Date.AddDays(30), Info(form).Emission)
+            Dim limite = Now.Date.AddDays(30)
+            Assert.Equal(DateSerial(limite.Year, limite.Month, Math.Min(limite.Day, 28)), Info(form).Emission)
             Dater(form, form.dtpDateVers, Info(form).Emission.AddDays(-1))
             Assert.Equal(Info(form).Emission, Info(form).DateVers)
             Dater(form, form.dtpDateVers, DateSerial(Info(form).Emission.Year + 1, 3, 1))
@@ -201,6 +202,9 @@ Public Class CotationTests
                           "La garantie de taux est de 30 jours.",
                           "Le début des versements doit se faire après l'émission du contrat.",
                           "Les versements doivent débuter au plus tard en janvier de l'année suivant l'émission du contrat."}, boites.Texts.Take(6))
+            ' The month's last day goes back to the 28th, or on to the next 1st when that 28th is past.
+            Dater(form, form.dtpEmission, DateSerial(Now.Year, Now.Month + 1, 0))
+            Assert.True(Info(form).Emission >= Now.Date AndAlso Info(form).Emission.Day <= 28)
         End Using
     End Sub
 
