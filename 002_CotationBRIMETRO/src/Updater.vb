@@ -67,6 +67,8 @@ Public Class Updater
             File.Delete(xmlFilename)
         Catch ex As Exception
             MsgBox("Une erreur est survenue, veuillez contacter le siège social (ERR302)", MsgBoxStyle.Critical)
+            ' The caller gets the error, not Nothing to compare.
+            Throw New UpdaterException(ex.Message)
         End Try
         Return content
     End Function
@@ -91,7 +93,7 @@ Public Class Updater
 
         Dim OutFileStream As FileStream
         Dim InStream As Stream
-        Dim ResponseStream As HttpWebResponse
+        Dim ResponseStream As HttpWebResponse = Nothing
 
         OutFileStream = New FileStream(Filename, FileMode.Create)
         Dim mRequest As HttpWebRequest
@@ -117,10 +119,13 @@ Public Class Updater
             Loop Until NumBytesRead = 0 ' exit loop
 
             InStream.Close()
-            OutFileStream.Close()
 
         Catch
-            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            ' A failed download goes to the caller as an error, not as a whole file.
+            Throw New UpdaterException(Err.Description)
+        Finally
+            OutFileStream.Close()
+            If ResponseStream IsNot Nothing Then ResponseStream.Close()
         End Try
 
     End Sub

@@ -80,6 +80,15 @@ Public Class CotationTests
         Dim minimum = CalculManager.Rachat(Info(form), True).Minimum
         Assert.True(minimum > 0)
         Assert.Equal(Argent(minimum, 2), form.txtRenteBrute.Text)
+        ' With the server out of reach: one message, and the quote goes on with the local rates.
+        Forms.GetType().GetProperty("frmMenu").SetValue(Forms, Nothing)
+        Settings("updateServer") = "http://127.0.0.1:9"
+        Using boites As New Dialogs
+            form = CinqAns()
+            Assert.Equal({"Une erreur est survenue, veuillez contacter le siège social (ERR302)"}, boites.Texts)
+        End Using
+        Assert.Equal(0.031D, CType(Champ(form, "InfoTaux"), DonneesTaux).Taux1)
+        Assert.Equal(Argent(CalculManager.Rachat(Info(form), True).Minimum, 2), form.txtRenteBrute.Text)
     End Sub
 
     <Fact>
