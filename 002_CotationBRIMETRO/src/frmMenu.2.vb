@@ -8,7 +8,8 @@ Partial Public Class frmMenu
 #Region "Common dialog et plus"
     Public Function DPI(ByVal logPixelOrientation As Integer) As Integer
         Dim pixel As IntPtr = CreateDC("DISPLAY", Nothing, Nothing, IntPtr.Zero)
-        Return GetDeviceCaps(pixel, logPixelOrientation)
+        DPI = GetDeviceCaps(pixel, logPixelOrientation)
+        DeleteDC(pixel)
     End Function
 #End Region
 
@@ -73,6 +74,7 @@ Partial Public Class frmMenu
             ' 120 dpi with SmallFont 96, a 10 pt font becomes 8 pt.
             Me.Controls(i).Font = New System.Drawing.Font(Me.Controls(i).Font.FontFamily, Me.Controls(i).Font.Size - Me.Controls(i).Font.Size / deviceGraphics * (deviceGraphics - SmallFont))
         Next
+        On Error GoTo 0
 
         ' This only reports that some network interface is up. It does not prove the update server
         ' can be reached.
@@ -247,7 +249,7 @@ Partial Public Class frmMenu
         End If
 
         chkIndex.Checked = InfoDonnees.Index
-        RendreUtilisable(MenuManager.ControleID.Taux_Index, InfoDonnees.Index, 0, False)
+        RendreUtilisable(MenuManager.ControleID.Taux_Index, InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie And InfoDonnees.Index, 0, False)
 
         enCours = False
 

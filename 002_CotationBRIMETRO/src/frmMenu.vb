@@ -83,5 +83,7 @@ Partial Public Class frmMenu
     ''' </summary>
     <System.Runtime.InteropServices.DllImport("Gdi32.dll")> Public Shared Function CreateDC(ByVal lpszDriver As String, ByVal lpszDeviceName As String, ByVal lpszOutput As String, ByVal devMode As IntPtr) As IntPtr
     End Function
+    <System.Runtime.InteropServices.DllImport("Gdi32.dll")> Public Shared Function DeleteDC(ByVal hDC As IntPtr) As Boolean
+    End Function
 
 End Class
