@@ -78,6 +78,8 @@ Public Class PageInfo
         If txtDuree.Text = "6" Then
             Detail1.Visible = False
         Else
+            ' Shown again, as a record before it may have hidden the section.
+            Detail1.Visible = True
             ' CLng, CInt and CDec parse the displayed text of the hidden boxes. Empty or
             ' non-numeric text throws here. A Duree of 1 gives "an", anything else "ans".
             lblListe.Text = FormatCurrency(CLng(txtMontant.Text), 0) & " pour une durée de " & txtDuree.Text & IIf(CInt(txtDuree.Text) = 1, " an", " ans").ToString & " au taux de " & FormatPercent(CDec(txtTaux.Text), 2, TriState.True)
