@@ -50,6 +50,7 @@ Public Class Cadre
         ' Each 7.7-inch block holds 34 yearly rows: 34 rows gives 1 block, 35 gives 2. With 0
         ' rows, Int(-0.01 / 34) is -1, so the block count is 0 and Math.Max raises it to 1.
         Dim NbPagesProduit = Math.Max(1, CInt(Int((Donnees_annees_reader.GetInt32(0) - 0.01) / 34) + 1))
+        Donnees_annees_reader.Close()
 
         If _ProduitSubReport Is Nothing Then
             _ProduitSubReport = New ChiffreInfo

@@ -61,6 +61,7 @@ Public Class RapportMaster
         ' For example, 34 rows give Int(33.99/34)+2 = 2, 35 rows give 3, and 0 rows give
         ' Int(-0.0003)+2 = 1, which is raised to 2.
         Dim nbrProduit As Integer = Math.Max(2, CInt(Int((reader.GetInt32(0) - 0.01) / 34) + 2))
+        reader.Close()
 
         If _Assure0SubReport Is Nothing Then
             _Assure0SubReport = New Cadre()

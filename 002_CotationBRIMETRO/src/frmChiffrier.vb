@@ -48,9 +48,9 @@ Public Class frmChiffrier
         dtbl = ds.Tables("ChiffrierLigne1")
         For i = 0 To dtbl.Columns.Count - 1
             ' A column is kept only if its values sum to a nonzero total, so an all-zero column is
-            ' hidden, as is one whose values cancel out.
+            ' hidden, as is one whose values cancel out or that has no value (a null sum).
             total = dtbl.Compute("Sum(" & dtbl.Columns(i).ColumnName & ")", "")
-            If CDec(total.ToString) <> 0 Then
+            If Not IsDBNull(total) AndAlso CDec(total.ToString) <> 0 Then
                 StrColonne = dtbl.Columns(i).ColumnName
                 qry = "SELECT * FROM Chiffrier_Nom WHERE Nom_Colonne = @Nom_Colonne"
                 cmd1 = New SqlCeCommand(qry, MenuManager.connection)
@@ -60,6 +60,7 @@ Public Class frmChiffrier
                 ' The second and fifth fields of the Chiffrier_Nom row are stored as the header
                 ' text and the cell format.
                 UpdateChiffrierMenu(StrColonne, reader.GetString(1), y, reader.GetString(4))
+                reader.Close()
                 ' Counts kept columns only, so Indice runs 0, 1, 2 without gaps and sets the
                 ' display order.
                 y = y + 1
@@ -153,6 +154,7 @@ Public Class frmChiffrier
             reader2.Read()
 
             Me.DataGridView1.Columns.Item(i).DefaultCellStyle.Format = reader2.GetString(0)
+            reader2.Close()
             Me.DataGridView1.Columns.Item(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             ' Sorting is disabled so rows stay in Age order.
             Me.DataGridView1.Columns.Item(i).SortMode = DataGridViewColumnSortMode.NotSortable

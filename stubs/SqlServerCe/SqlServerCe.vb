@@ -95,6 +95,10 @@ Namespace System.Data.SqlServerCe
         Public Function GetString(i As Integer) As String
             Return Convert.ToString(Inner.GetValue(i))
         End Function
+
+        Public Sub Close()
+            Inner.Close()
+        End Sub
     End Class
 
     Public Class SqlCeDataAdapter
