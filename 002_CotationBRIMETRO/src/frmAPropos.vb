@@ -14,7 +14,7 @@ Public NotInheritable Class frmAPropos
 
         Me.Text = "À Propos ..."
         Me.LabelProductName.Text = "Logiciel de cotation de BRIMETRO/FRV"
-        Me.LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString.Remove(5)) & " (Avril 2015)"
+        Me.LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString(3)) & " (Avril 2015)"
         Me.LabelCopyright.Text = My.Application.Info.Copyright
         Me.LabelCompanyName.Text = "FensaLio"
     End Sub
