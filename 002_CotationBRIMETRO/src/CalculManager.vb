@@ -64,6 +64,7 @@ Module CalculManager
                     Calcul.Maximum = 0
                     Calcul.Versement = Info.Rente
                     Calcul.SansPenalite = 0
+                    If Not AvecPenaliteRachat Then Calcul.SansPenalite = Calcul.Versement * MaxBoucle
                     Retrait1erJUL = True
                 Else
                     ' In later years the minimum, maximum and penalty-free amount come from the

@@ -386,8 +386,9 @@ Public Class CotationTests
                          Return lu.Tables(0)
                      End Function
         Dim ecart = Function(terme As Integer, debut As Date, annee As Integer) CDbl(soldes(0, terme, debut).Rows(annee)("Solde")) - CDbl(soldes(0.02D, terme, debut).Rows(annee)("Solde"))
-        ' The variable deposit is penalty-free on every monthly payment of the year.
+        ' The variable deposit is penalty-free on every monthly payment of the year, the issue year too.
         Assert.InRange(ecart(6, #1/1/2026#, 2), 0.0, 1.0)
+        Assert.InRange(ecart(6, #7/1/2025#, 1), 0.0, 1.0)
         Dim sansPenalite = soldes(0, 5, #1/1/2026#)
         Dim avecPenalite = soldes(0.02D, 5, #1/1/2026#)
         Assert.Equal(2000.0, CDbl(avecPenalite.Rows(1)("VersMs")))
