@@ -145,13 +145,13 @@ Public Class ComponentInfo
         End Set
     End Property
 
-    Private mLaucher As Launcher
+    Private mLauncher As Launcher
     Public Property launcher() As Launcher
         Get
-            Return mLaucher
+            Return mLauncher
         End Get
         Set(ByVal value As Launcher)
-            mLaucher = value
+            mLauncher = value
         End Set
     End Property
 

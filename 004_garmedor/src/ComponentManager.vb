@@ -150,7 +150,7 @@ Public Class ComponentManager
         Dim lReader As New XmlDocument
         Dim lnodeComponentList As XmlNodeList
         Dim lnodeComponent As XmlNode
-        Dim setToThis As Integer = 0
+        Dim lPreviousOrdre As Integer = 0
 
         ' Any failure below is rethrown as ComponentManagerException carrying only the
         ' original message, and no partial table is returned. This includes a missing child
@@ -181,9 +181,9 @@ Public Class ComponentManager
                     Case "uvie-forms"
                         lComponentInfo.Ordre = 5
                     Case Else
-                        lComponentInfo.Ordre = setToThis + 1
+                        lComponentInfo.Ordre = lPreviousOrdre + 1
                 End Select
-                setToThis = lComponentInfo.Ordre
+                lPreviousOrdre = lComponentInfo.Ordre
                 lComponentInfo.name = lnodeComponent.SelectSingleNode("Name").InnerText
                 lComponentInfo.nameEn = lnodeComponent.SelectSingleNode("NameEN").InnerText
                 lComponentInfo.texte = lnodeComponent.SelectSingleNode("Texte").InnerText
@@ -225,7 +225,7 @@ Public Class ComponentManager
         Dim lnodeComponentList As XmlNodeList
 
         Dim lnodeComponent As XmlNode
-        Dim setToThis As Integer = 0
+        Dim lPreviousOrdre As Integer = 0
 
         Try
             'lecture du fichier
@@ -253,9 +253,9 @@ Public Class ComponentManager
                     Case "boutton"
                         lUpdateInfo.Ordre = 6
                     Case Else
-                        lUpdateInfo.Ordre = setToThis + 1
+                        lUpdateInfo.Ordre = lPreviousOrdre + 1
                 End Select
-                setToThis = lUpdateInfo.Ordre
+                lPreviousOrdre = lUpdateInfo.Ordre
                 ' Every child element read here is required; a single missing one aborts the
                 ' whole update read.
                 lUpdateInfo.Faire = lnodeComponent.SelectSingleNode("faire").InnerText

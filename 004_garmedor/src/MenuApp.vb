@@ -151,7 +151,7 @@ Public Class MenuApp
 		Dim lNodeList As XmlNodeList
 		Dim lDocument As XmlDocument
 		Dim idNode As String
-		Dim lForm As System.Diagnostics.FileVersionInfo
+		Dim lVersionInfo As System.Diagnostics.FileVersionInfo
 		Dim lSansChar As String
 		Dim lResponse As DialogResult
 		Dim mess, mess_EN As String
@@ -196,9 +196,9 @@ Public Class MenuApp
 
 				lDocument.Load(Application.StartupPath & "\" & My.Settings.xmlFilename)
 				lNodeList = lDocument.SelectNodes("/components/application")
-				lForm = FileVersionInfo.GetVersionInfo(sExePath)
+				lVersionInfo = FileVersionInfo.GetVersionInfo(sExePath)
 				'données de l'exe à comparer avec le xml
-				t = lForm.FileVersion.ToString
+				t = lVersionInfo.FileVersion.ToString
 				t = t.Remove(t.Length - 2)
 				lSansChar = t
 
@@ -412,18 +412,18 @@ Public Class MenuApp
     ''' is caught here.
     ''' </summary>
     Public Sub checkForUpdates(ByVal pSilent As Boolean)
-        Dim lUpdatesCount As Hashtable
+        Dim lUpdates As Hashtable
         Dim updaterException As UpdaterException
 
         titre = IIf(My.Settings.Langue = 0, "Mise à jour", "Update")
         Try
-            lUpdatesCount = Me.mUpdater.DownloadUpdates()
-            If lUpdatesCount.Count() = 0 AndAlso Not pSilent Then
+            lUpdates = Me.mUpdater.DownloadUpdates()
+            If lUpdates.Count() = 0 AndAlso Not pSilent Then
                 texte = IIf(My.Settings.Langue = 0, "Aucune mise à jour disponible", "No update available")
 
 				MsgBox(texte, MsgBoxStyle.Information, titre)
-			ElseIf lUpdatesCount.Count > 0 Then
-                Mise_A_Jour.UpdateList = lUpdatesCount
+			ElseIf lUpdates.Count > 0 Then
+                Mise_A_Jour.UpdateList = lUpdates
                 Mise_A_Jour.Show()
                 Me.Enabled = False
 
@@ -458,17 +458,17 @@ Public Class MenuApp
 		Dim lButton As Button = CType(pSender, Button)
 		' The button Tag holds the component id set in updateAppList.
 		Dim lCompInfo As ComponentInfo = CType(Me.mComponentManager.components.Item(lButton.Tag), ComponentInfo)
-		Dim e As String
-		Dim e_en As String
+		Dim lNotice As String
+		Dim lNoticeEn As String
 
-		e = "Notez que la seule option de coûts d’assurance maintenant disponible dans le produit Ulysse 2000 est l’option TRA. Même si le logiciel permet toujours d’illustrer les autres options (T-100 et TRA jusqu’à 65 ans), seules les propositions d’assurance présentées avec l’option TRA seront étudiées. Merci de votre collaboration."
-		e_en = "Please note that the only option of costs of insurance available in the product Ulysses 2000 is the YRT option. Even if the software always allows to illustrate the other options (T-100 and YRT to 65), only the applications submitted with the YRT option will be studied. Thank you for your cooperation."
+		lNotice = "Notez que la seule option de coûts d’assurance maintenant disponible dans le produit Ulysse 2000 est l’option TRA. Même si le logiciel permet toujours d’illustrer les autres options (T-100 et TRA jusqu’à 65 ans), seules les propositions d’assurance présentées avec l’option TRA seront étudiées. Merci de votre collaboration."
+		lNoticeEn = "Please note that the only option of costs of insurance available in the product Ulysses 2000 is the YRT option. Even if the software always allows to illustrate the other options (T-100 and YRT to 65), only the applications submitted with the YRT option will be studied. Thank you for your cooperation."
 		Dim lLauncher = lCompInfo.launcher
 		If Not lLauncher Is Nothing Then
 
 			' This product always shows its notice before it starts.
 			If lCompInfo.id = "uvie-ulysse" Then
-				MsgBox(IIf(My.Settings.Langue = 0, e, e_en), MsgBoxStyle.Information)
+				MsgBox(IIf(My.Settings.Langue = 0, lNotice, lNoticeEn), MsgBoxStyle.Information)
 
 			End If
 
@@ -511,7 +511,7 @@ Public Class MenuApp
     ''' list. The load handler also repeats the update check when updates are active. A new
     ''' CtrFormulaire is made so the forms area shows the new language the next time it opens.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLangue.Click
+    Private Sub btnLangue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLangue.Click
 
 		My.Settings.Langue = IIf(My.Settings.Langue = 0, 1, 0)
 		FichierSave()
@@ -564,7 +564,7 @@ Public Class MenuApp
 	''' KeyPreview lets the form see these keys first. Ctrl+Shift+Alt+J toggles updates and
 	''' Ctrl+Shift+Alt+R toggles test mode, and each change is saved at once.
 	''' </summary>
-	Private Sub cboTypeIllustration_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+	Private Sub MenuApp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
 		If e.Control And e.Shift And e.KeyCode = Keys.J And e.Alt Then
 

@@ -12,7 +12,7 @@ Public Class Mise_A_Jour
     ''' Shared by all three link labels. The form and MenuApp always close, whether or not a browser
     ''' is started.
     ''' </summary>
-    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLbl2.LinkClicked, LinkLbl1.LinkClicked, LinkLbl3.LinkClicked
+    Private Sub LinkLbl_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLbl2.LinkClicked, LinkLbl1.LinkClicked, LinkLbl3.LinkClicked
 
         e.Link.Visited = True
         Dim theDirectory As String = e.Link.LinkData
@@ -211,7 +211,7 @@ Public Class Mise_A_Jour
     End Sub
 
 
-    Private Sub frmContenu_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Mise_A_Jour_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Runs on every close of this form, including the closes started by the link and button
         ' handlers.
         MenuApp.Enabled = True

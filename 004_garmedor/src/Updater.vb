@@ -34,8 +34,8 @@ Public Class Updater
             skey = enumCompoS.Current
             If skey = "version" Then
                 Dim supdInfo As UpdateInfo = CType(serverCompoList(skey), UpdateInfo)
-                Dim lupnInfo As UpdateInfo = CType(localCompoList(skey), UpdateInfo)
-                If supdInfo.Texte <> lupnInfo.Texte Then
+                Dim lupdInfo As UpdateInfo = CType(localCompoList(skey), UpdateInfo)
+                If supdInfo.Texte <> lupdInfo.Texte Then
                     myUpdtList.Add(supdInfo)
                     Exit For
                 End If
@@ -62,8 +62,8 @@ Public Class Updater
             skey = enumCompoS.Current
             If skey = "version" Then
                 Dim supdInfo As UpdateInfo = CType(serverCompoList(skey), UpdateInfo)
-                Dim lupnInfo As UpdateInfo = CType(localCompoList(skey), UpdateInfo)
-                If supdInfo.Texte <> lupnInfo.Texte Then
+                Dim lupdInfo As UpdateInfo = CType(localCompoList(skey), UpdateInfo)
+                If supdInfo.Texte <> lupdInfo.Texte Then
                     Return serverCompoList
                 End If
             End If
@@ -71,7 +71,7 @@ Public Class Updater
         Return myUpdtList
     End Function
 
-    Public Sub installUpdates(ByVal pComponents As List(Of ComponentInfo), ProgressBarCaliss As ProgressBar)
+    Public Sub installUpdates(ByVal pComponents As List(Of ComponentInfo), pProgressBar As ProgressBar)
         Dim localCompoList As Hashtable
         localCompoList = mComponentManager.components
 

@@ -42,8 +42,8 @@ Public Class CtrFormulaire
                 End With
                 ' Every list view shares these handlers, and sender tells them which list was
                 ' used.
-                AddHandler lv.DoubleClick, AddressOf ListView1_DoubleClick
-                AddHandler lv.KeyPress, AddressOf ListView1_KeyPress
+                AddHandler lv.DoubleClick, AddressOf ListView_DoubleClick
+                AddHandler lv.KeyPress, AddressOf ListView_KeyPress
                 ' On ajoute le lv dans l'onglet
                 tbp.Controls.Add(lv)
                 ' On ajoute l'onglet dans le TabControl
@@ -73,7 +73,7 @@ Public Class CtrFormulaire
         End If
     End Sub
 
-    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim affiche As ListView = sender
 
         If affiche.SelectedItems.Count = 0 Then Exit Sub
@@ -104,10 +104,10 @@ Public Class CtrFormulaire
 
     End Sub
 
-    Private Sub ListView1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ListView_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         ' Enter reuses the double-click handler, and sender is still the list view.
         If e.KeyChar = ChrW(13) Then
-            ListView1_DoubleClick(sender, e)
+            ListView_DoubleClick(sender, e)
         End If
     End Sub
 End Class

@@ -137,7 +137,7 @@ Public Class MenuTests
         Assert.Equal({"BRIMETRO/LIF application", "Transfer of funds"}, liste.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         Using boites As New Dialogs
             liste.Items(0).Selected = True
-            Appel(formulaires, "ListView1_KeyPress", liste, New KeyPressEventArgs(ChrW(13)))
+            Appel(formulaires, "ListView_KeyPress", liste, New KeyPressEventArgs(ChrW(13)))
             Assert.EndsWith("EQC1001.pdf", boites.Texts.Single())
         End Using
     End Sub
@@ -165,7 +165,7 @@ Public Class MenuTests
         Assert.Equal("Télécharger", fenetre.cmd1.Text)
         Assert.InRange(fenetre.cmd1.Bottom, 0, fenetre.ClientSize.Height)
         ' A link whose data was "vide" opens nothing; under Mono an http address cannot be opened here.
-        Appel(fenetre, "LinkLabel1_LinkClicked", fenetre.LinkLbl1, New LinkLabelLinkClickedEventArgs(New LinkLabel.Link(0, 0, "")))
+        Appel(fenetre, "LinkLbl_LinkClicked", fenetre.LinkLbl1, New LinkLabelLinkClickedEventArgs(New LinkLabel.Link(0, 0, "")))
         Assert.True(fenetre.IsDisposed)
         Assert.True(form.IsDisposed)
     End Sub
@@ -188,8 +188,8 @@ Public Class MenuTests
     Public Sub HiddenKeys_ToggleUpdatesAndTestMode_AndSaveThem()
         Dim form = Menu(0)
         Using boites As New Dialogs
-            Appel(form, "cboTypeIllustration_KeyDown", form, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.J))
-            Appel(form, "cboTypeIllustration_KeyDown", form, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.R))
+            Appel(form, "MenuApp_KeyDown", form, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.J))
+            Appel(form, "MenuApp_KeyDown", form, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.Alt Or Keys.R))
             Assert.Equal({"Update débloqué", "Version test"}, boites.Texts)
         End Using
         Assert.Equal(1, CInt(SavedRow()("Update")))
