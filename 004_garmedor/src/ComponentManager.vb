@@ -208,8 +208,7 @@ Public Class ComponentManager
             Next
 
         Catch erreur As Exception
-            Dim lException As New ComponentManagerException(erreur.Message)
-            Throw lException
+            Throw New ComponentManagerException(erreur.Message)
         End Try
 
         'Retourne la liste des composents
@@ -280,8 +279,7 @@ Public Class ComponentManager
                 lUpdate.Add(lUpdateInfo.id, lUpdateInfo)
             Next
         Catch erreur As Exception
-            Dim lException As New ComponentManagerException(erreur.Message)
-            Throw lException
+            Throw New ComponentManagerException(erreur.Message)
         End Try
 
         'Retourne la liste des composents

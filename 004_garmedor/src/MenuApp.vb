@@ -44,7 +44,6 @@ Public Class MenuApp
 
 		Me.InitializeComponent()
 
-		Dim nbre As Integer = appSplit.Height 'LOL !!
 		' Needs StatusBar1, so it must come after InitializeComponent.
 		mUpdater = New Updater(mComponentManager, Me.StatusBar1)
 	End Sub
@@ -58,7 +57,6 @@ Public Class MenuApp
 		Dim switch As String = "/l="
 		Dim langue As String = ""
 		For Each argument As String In My.Application.CommandLineArgs
-			argument.ToLower()
 			If argument.ToLower.StartsWith(switch) Then
 
 				langue = argument.Remove(0, switch.Length)
@@ -75,7 +73,6 @@ Public Class MenuApp
     Private Sub menuapp_Load(ByVal pSender As Object, ByVal pEvent As System.EventArgs) Handles Me.Load
         Dim lCompInfo As ComponentInfo
 		Dim lComponents As Hashtable
-		Dim appId As Char = ControlChars.Cr
 
 		StatusBar1.Text = ""
 		' Runs after ParseCommandLineArgs, so a saved Save.xml overrides the /l= switch.
@@ -89,7 +86,7 @@ Public Class MenuApp
 			Dim DPICurrent As Integer = DPI(LOGPIXELSX)
 			Dim j As Integer
 			For j = 0 To Me.Controls.Count - 1
-				Me.Controls(j).Font = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - (Me.Controls(j).Font.Size / DPICurrent * (DPICurrent - 96)))
+				Me.Controls(j).Font = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - (Me.Controls(j).Font.Size / DPICurrent * (DPICurrent - SmallFont)))
 			Next
 			ouverture = False
 			On Error GoTo 0
@@ -186,7 +183,6 @@ Public Class MenuApp
 		'identifie le dossier de l'app
 		sExePath = getDefaultDirectory("") + "\Illustration\Illustration.exe"
 		'données du XML
-		Dim t As String
 		Try
 
 			If File.Exists(sExePath) Then
@@ -198,9 +194,8 @@ Public Class MenuApp
 				lNodeList = lDocument.SelectNodes("/components/application")
 				lVersionInfo = FileVersionInfo.GetVersionInfo(sExePath)
 				'données de l'exe à comparer avec le xml
-				t = lVersionInfo.FileVersion.ToString
-				t = t.Remove(t.Length - 2)
-				lSansChar = t
+				lSansChar = lVersionInfo.FileVersion.ToString
+				lSansChar = lSansChar.Remove(lSansChar.Length - 2)
 
 				For Each lNode In lNodeList
 					idNode = lNode.Attributes.GetNamedItem("id").Value
@@ -359,13 +354,13 @@ Public Class MenuApp
                         ulAppLabel.Margin = New System.Windows.Forms.Padding(0, 0, 0, 10)
                         ulAppLabel.Dock = DockStyle.Fill
                         ulAppLabel.Font = New System.Drawing.Font(ulAppLabel.Font, System.Drawing.FontStyle.Bold)
-                        ulAppLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(59, Byte), Integer), CType(CType(79, Byte), Integer))
+                        ulAppLabel.ForeColor = System.Drawing.Color.FromArgb(38, 59, 79)
 
                         ulDescriptionLabel.AutoSize = True
                         ulDescriptionLabel.Text = IIf(My.Settings.Langue = 0, ulComponentInfo.description, ulComponentInfo.descriptionEn)
                         ulDescriptionLabel.Margin = New System.Windows.Forms.Padding(10, 0, 0, 10)
                         ulDescriptionLabel.Dock = DockStyle.Fill
-                        ulDescriptionLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(59, Byte), Integer), CType(CType(79, Byte), Integer))
+                        ulDescriptionLabel.ForeColor = System.Drawing.Color.FromArgb(38, 59, 79)
 
                         ulAppButton.Height = 25
                         ulAppButton.Width = 80

@@ -116,7 +116,7 @@ Public Class Updater
             "This application will be closed to proceed with its update. " & ControlChars.NewLine & "When the update is complete, you may restart the application.")
             Titre = IIf(My.Settings.Langue = 0, "Mise à jour de cette application", "Application update")
             MessageBox.Show(Texte, Titre, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Dim proc As Process = installApp(selfUpdate, setupFileName, True)
+            installApp(selfUpdate, setupFileName, True)
             updateLocalComponentsXmlFromServer()
 
             Application.Exit()
@@ -170,7 +170,7 @@ Public Class Updater
         Texte = IIf(My.Settings.Langue = 0, "Installation de " + compString, _
         "Installation of " + compString)
         mStatusbar.Text = Texte
-        Dim proc As New Process
+        Dim proc As Process
         Try
             proc = Process.Start(startInfo)
         Catch ex As Exception
@@ -184,7 +184,6 @@ Public Class Updater
                                            ByVal localComp As ComponentInfo) As String
 
         Dim URL As String = pCompInfo.setupProfile.url
-        Dim newversion As String = pCompInfo.last_version
         Dim oldversion As String
         If localComp Is Nothing Then
             oldversion = "0"
@@ -283,7 +282,6 @@ Public Class Updater
                                   ByVal pFilename As String, _
                                   ByVal Taille As Long) As String
         Try
-            Dim webClient As New WebClient
             If pFilename Is Nothing Then
                 pFilename = System.IO.Path.GetTempFileName()
             End If
