@@ -16,8 +16,8 @@ Module CalculManager
         'Générales
         Dim Calcul As Calcul = Nothing   'Variable pour calculer les valeurs rachetables
         ' This filter leaves emptied deposits out when choosing where to withdraw.
-        Dim ChixDepot As String = "Montant <> 0"
-        Dim Renouv12 As Boolean = False
+        Dim ChoixDepot As String = "Montant <> 0"
+        Dim DepotsEpuises As Boolean = False
         Dim ChiffreImplique(4) As Boolean
         Dim IDChiffre As Integer = 0
 
@@ -210,11 +210,11 @@ Module CalculManager
                             Dim CertIns As DataRow()
                             CertIns = Nothing
 
-                            CertIns = Calcul.InfoCert.Select(ChixDepot, TriDepot)
+                            CertIns = Calcul.InfoCert.Select(ChoixDepot, TriDepot)
                             ' Once no deposit is left this flag is never reset. Every later
                             ' withdrawal then runs with a zero deposit and draws only on CIQ.
                             If CertIns.Count = 0 Then
-                                Renouv12 = True
+                                DepotsEpuises = True
                             End If
 
                             Dim CIQDebut As Decimal = Calcul.CIQ
@@ -227,9 +227,9 @@ Module CalculManager
                             Dim NoCert As Integer
 
                             'Pour chaque dépôt
-                            For ic As Integer = 0 To IIf(Renouv12, 1, CertIns.Count - 1)
+                            For ic As Integer = 0 To IIf(DepotsEpuises, 1, CertIns.Count - 1)
                                 'Choisir l'enveloppe à piger
-                                If Renouv12 Then
+                                If DepotsEpuises Then
                                     Depot = 0
                                     TauxInte = 0
                                 Else
@@ -295,7 +295,7 @@ Module CalculManager
                                 ' first deposit drawn.
                                 CIQDebut = Nothing
                                 TotalInte1Jul = TotalInte1Jul + MontantInte1Jul + DepotAcco
-                                If Not Renouv12 Then
+                                If Not DepotsEpuises Then
                                     ' The rows returned by Select belong to InfoCert, so this
                                     ' writes the new amount into the table itself.
                                     CertIns(ic).Item("Montant") = Depot
@@ -363,19 +363,19 @@ Module CalculManager
         Return ((1 + Taux) ^ Annees) * (1 + ((Taux * Jours) / 365))
     End Function
 
-    Private Function CalculMinMax(ByVal Info As Donnees, ByVal InfoCalcul As Calcul, ByVal DateCaclul As Date, Optional ByVal Mettre0 As Boolean = False) As ResulatCalcul
+    Private Function CalculMinMax(ByVal Info As Donnees, ByVal InfoCalcul As Calcul, ByVal DateCalcul As Date, Optional ByVal Mettre0 As Boolean = False) As ResulatCalcul
         Try
             Dim Resultat As ResulatCalcul
             Dim CIQ As Decimal = InfoCalcul.CIQ
 
             Dim Facteur As Integer = IIf(Info.Frequence = FrequenceID.Mensuelle, 12, 1)
-            Dim Age As Integer = CalculAge(Info.DDNCalcul, DateCaclul)   'Muni de la DDN
+            Dim Age As Integer = CalculAge(Info.DDNCalcul, DateCalcul)   'Muni de la DDN
             Resultat.Age = Age
             ' Deposits are valued the day before, so December 31 for a January 1 calculation.
-            DateCaclul = DateAdd(DateInterval.Day, -1, DateCaclul)
+            DateCalcul = DateAdd(DateInterval.Day, -1, DateCalcul)
             With InfoCalcul.InfoCert
                 For iRow As Integer = 0 To .Rows.Count - 1
-                    CIQ = CIQ + CalculValeurAcc(CLng(.Rows(iRow).Item("Montant")), CDec(.Rows(iRow).Item("Taux")), CDate(.Rows(iRow).Item("Emission")), DateCaclul)
+                    CIQ = CIQ + CalculValeurAcc(CLng(.Rows(iRow).Item("Montant")), CDec(.Rows(iRow).Item("Taux")), CDate(.Rows(iRow).Item("Emission")), DateCalcul)
                 Next
             End With
             Resultat.Solde = CIQ
@@ -460,10 +460,10 @@ Module CalculManager
             Dim MontantNUL(4) As Boolean
             Dim ic As Integer = 0
 
-            Dim FraHor As DataRow
-            For Each FraHor In InfoCalcul.InfoCert.Rows
+            Dim RowT As DataRow
+            For Each RowT In InfoCalcul.InfoCert.Rows
                 ' With CIQ_Seul, no row is flagged.
-                If CLng(FraHor.Item("Montant")) = 0 And Not CIQ_Seul Then
+                If CLng(RowT.Item("Montant")) = 0 And Not CIQ_Seul Then
                     MontantNUL(ic) = True
                 Else
                     MontantNUL(ic) = False

@@ -46,7 +46,7 @@ Public Class ComponentManager
 
     Public Function readComponentConfig(ByVal pConfigFile As String) As Hashtable
 
-        Dim pTaux As New Hashtable
+        Dim lTaux As New Hashtable
         Dim nodelist As XmlNodeList
         Dim xmlElement As XmlNode
         Dim vXDocument As New XmlDocument
@@ -81,7 +81,7 @@ Public Class ComponentManager
                 vTaux.BandeFin = Convertir(xmlElement.SelectSingleNode("Ligne18").InnerText, 18)
                 ' The entry is added only after all 18 fields convert, so any failure leaves the
                 ' table empty.
-                pTaux.Add(1, vTaux)
+                lTaux.Add(1, vTaux)
             Next xmlElement
 
 
@@ -90,7 +90,7 @@ Public Class ComponentManager
             ' table is returned.
             MsgBox("Une erreur est survenue, veuillez contacter le siège social (ERR301)", MsgBoxStyle.Critical)
         End Try
-        Return pTaux
+        Return lTaux
     End Function
 
     ''' <summary>

@@ -93,10 +93,10 @@ Public Class Updater
 
         Dim OutFileStream As FileStream
         Dim InStream As Stream
-        Dim ResponseStream As HttpWebResponse = Nothing
+        Dim Response As HttpWebResponse = Nothing
 
         OutFileStream = New FileStream(Filename, FileMode.Create)
-        Dim mRequest As HttpWebRequest
+        Dim Request As HttpWebRequest
 
         Dim BytesReceived As Byte()
         Dim NumBytesRead As Integer
@@ -105,11 +105,11 @@ Public Class Updater
 
         Try
 
-            mRequest = CType(HttpWebRequest.Create(sURL), HttpWebRequest)
+            Request = CType(HttpWebRequest.Create(sURL), HttpWebRequest)
 
-            ResponseStream = CType(mRequest.GetResponse(), HttpWebResponse)
+            Response = CType(Request.GetResponse(), HttpWebResponse)
 
-            InStream = mRequest.GetResponse.GetResponseStream() 'get the stream from the internet file
+            InStream = Request.GetResponse.GetResponseStream() 'get the stream from the internet file
 
 
             Do
@@ -125,7 +125,7 @@ Public Class Updater
             Throw New UpdaterException(Err.Description)
         Finally
             OutFileStream.Close()
-            If ResponseStream IsNot Nothing Then ResponseStream.Close()
+            If Response IsNot Nothing Then Response.Close()
         End Try
 
     End Sub

@@ -1,14 +1,14 @@
 Imports System.Data.SqlServerCe
 
 Public Class frmChiffrier
-    Private Sub Form2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmChiffrier_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' Activer la forme du menu lorsque la forme enfant est fermée
         frmMenu.Enabled = True
 
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmChiffrier_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Titre
         Me.Text = "Chiffrier"

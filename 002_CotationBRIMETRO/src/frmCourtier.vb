@@ -58,14 +58,14 @@ Public Class frmCourtier
     Private Sub frmCourtier_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Ajuster le format des polices pour les écrans 125% et 150% et 175% et 200%
-        Dim intValeur As Integer
-        intValeur = frmMenu.DPI(88)
-        If intValeur <> 0 Then
+        Dim dpi As Integer
+        dpi = frmMenu.DPI(88)
+        If dpi <> 0 Then
             Dim index As Integer
             For index = 0 To Me.Controls.Count - 1
-                ' Scales each font by 96/intValeur: at 120, size 8.25 becomes 8.25 - 8.25/120*24 =
+                ' Scales each font by 96/dpi: at 120, size 8.25 becomes 8.25 - 8.25/120*24 =
                 ' 6.6.
-                Me.Controls(index).Font = New Font(Me.Controls(index).Font.FontFamily, Me.Controls(index).Font.Size - Me.Controls(index).Font.Size / intValeur * (intValeur - 96))
+                Me.Controls(index).Font = New Font(Me.Controls(index).Font.FontFamily, Me.Controls(index).Font.Size - Me.Controls(index).Font.Size / dpi * (dpi - 96))
             Next
         End If
 

@@ -118,7 +118,7 @@ Public Class frmFormat
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles chkCouvRapport.CheckedChanged
+    Private Sub chkCouvRapport_CheckedChanged(sender As Object, e As EventArgs) Handles chkCouvRapport.CheckedChanged
         ' Skips the write when Load sets Checked from the saved value.
         If encours Then Exit Sub
         My.Settings.CouvRapport = chkCouvRapport.Checked

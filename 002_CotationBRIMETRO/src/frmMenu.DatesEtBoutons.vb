@@ -460,7 +460,7 @@ Partial Public Class frmMenu
     End Sub
 
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smChiffrier.Click, tlbChiffrier.Click
+    Private Sub tlbChiffrier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smChiffrier.Click, tlbChiffrier.Click
         ' Moving focus makes the Leave handler of the control being edited store its value before
         ' VerifFinal checks it. VerifFinal returns True when the quote must not go ahead.
         lblNom.Focus()
@@ -499,13 +499,13 @@ Partial Public Class frmMenu
 
             rpt = New RapportMaster
             ' The viewer is never shown. It only holds the report document for the PDF export.
-            ViewerCaliss = New DataDynamics.ActiveReports.Viewer.Viewer
-            ViewerCaliss.Document = rpt.Document
+            VisionneurPdf = New DataDynamics.ActiveReports.Viewer.Viewer
+            VisionneurPdf.Document = rpt.Document
 
             Rachat(InfoDonnees, False)
             rpt.Run(True)
             Me.Cursor = Cursors.Default
-            pdfExporter.Export(ViewerCaliss.Document, FileNom)
+            pdfExporter.Export(VisionneurPdf.Document, FileNom)
             ProgBarRapport.Value = 100
             ' Opens the PDF with whatever application the shell associates with .pdf.
             Diagnostics.Process.Start(FileNom)

@@ -58,14 +58,14 @@ Partial Public Class frmMenu
     ''' lets printing go on.
     ''' </summary>
     Private Function VerifFinal() As Boolean
-        Dim Bool As Boolean = False
+        Dim Bloque As Boolean = False
 
         If InfoDonnees.DepotTot = 0 Then
             MsgBox("Veuillez spécifier au moins un dépôt.", MsgBoxStyle.Exclamation)
-            Bool = True
+            Bloque = True
         End If
 
-        Return Bool
+        Return Bloque
     End Function
 
 #End Region

@@ -68,11 +68,11 @@ Partial Public Class frmMenu
     Private Sub frmMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Tous ce qui est lu entre On Error et On Error GoTo 0 sera ignoré
         On Error Resume Next
-        Dim deviceGraphics As Integer = DPI(LOGPIXELSX)
+        Dim dpiEcran As Integer = DPI(LOGPIXELSX)
         For i As Integer = 0 To Me.Controls.Count - 1
             ' Size - Size / dpi * (dpi - SmallFont) equals Size * SmallFont / dpi. For example, at
             ' 120 dpi with SmallFont 96, a 10 pt font becomes 8 pt.
-            Me.Controls(i).Font = New System.Drawing.Font(Me.Controls(i).Font.FontFamily, Me.Controls(i).Font.Size - Me.Controls(i).Font.Size / deviceGraphics * (deviceGraphics - SmallFont))
+            Me.Controls(i).Font = New System.Drawing.Font(Me.Controls(i).Font.FontFamily, Me.Controls(i).Font.Size - Me.Controls(i).Font.Size / dpiEcran * (dpiEcran - SmallFont))
         Next
         On Error GoTo 0
 

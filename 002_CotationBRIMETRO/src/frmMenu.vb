@@ -67,7 +67,7 @@ Partial Public Class frmMenu
     Public Const SmallFont As Integer = 96
     Private mUpdater As Updater
     Private rpt As RapportMaster
-    Private ViewerCaliss As DataDynamics.ActiveReports.Viewer.Viewer
+    Private VisionneurPdf As DataDynamics.ActiveReports.Viewer.Viewer
     Private InfoTaux As MenuManager.DonneesTaux
 
     ''' <summary>
