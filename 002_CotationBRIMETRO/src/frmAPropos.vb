@@ -4,10 +4,10 @@ Public NotInheritable Class frmAPropos
     Private Sub frmAPropos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Set the title of the form.
 
-        Dim dpi As Integer = frmMenu.DPI(88)
+        Dim dpi As Integer = frmMenu.DPI(frmMenu.LOGPIXELSX)
         If dpi <> 0 Then
             For i As Integer = 0 To Me.Controls.Count - 1
-                Me.Controls(i).Font = New Font(Me.Controls(i).Font.FontFamily, Me.Controls(i).Font.Size - (Me.Controls(i).Font.Size / dpi * (dpi - 96)))
+                Me.Controls(i).Font = New Font(Me.Controls(i).Font.FontFamily, Me.Controls(i).Font.Size - (Me.Controls(i).Font.Size / dpi * (dpi - frmMenu.SmallFont)))
             Next
         End If
 

@@ -59,13 +59,13 @@ Public Class frmCourtier
 
         ' Ajuster le format des polices pour les écrans 125% et 150% et 175% et 200%
         Dim dpi As Integer
-        dpi = frmMenu.DPI(88)
+        dpi = frmMenu.DPI(frmMenu.LOGPIXELSX)
         If dpi <> 0 Then
             Dim index As Integer
             For index = 0 To Me.Controls.Count - 1
                 ' Scales each font by 96/dpi: at 120, size 8.25 becomes 8.25 - 8.25/120*24 =
                 ' 6.6.
-                Me.Controls(index).Font = New Font(Me.Controls(index).Font.FontFamily, Me.Controls(index).Font.Size - Me.Controls(index).Font.Size / dpi * (dpi - 96))
+                Me.Controls(index).Font = New Font(Me.Controls(index).Font.FontFamily, Me.Controls(index).Font.Size - Me.Controls(index).Font.Size / dpi * (dpi - frmMenu.SmallFont))
             Next
         End If
 

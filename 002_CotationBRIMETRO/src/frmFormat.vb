@@ -19,7 +19,7 @@ Public Class frmFormat
                 ' Only the pair decimal 0 with grouping 1 is refused; the rejected choice is never
                 ' saved.
                 If (val = 0 And My.Settings.InfoGroupement = 1) Then
-                    MsgBox("Le symbole de groupement des chiffres doit être différent du symbole de décimal.", 48)
+                    MsgBox("Le symbole de groupement des chiffres doit être différent du symbole de décimal.", MsgBoxStyle.Exclamation)
                     encours = True
                     ' Restores the saved value with the flag set, so this change does not run the
                     ' handler again.
@@ -32,7 +32,7 @@ Public Class frmFormat
             Case "cboGroupement"
                 val = cbo.SelectedValue
                 If (val = 1 And My.Settings.InfoDecimal = 0) Then
-                    MsgBox("Le symbole de groupement des chiffres doit être différent du symbole de décimal.", 48)
+                    MsgBox("Le symbole de groupement des chiffres doit être différent du symbole de décimal.", MsgBoxStyle.Exclamation)
                     encours = True
                     cboGroupement.SelectedValue = My.Settings.InfoGroupement
                     encours = False
@@ -61,7 +61,7 @@ Public Class frmFormat
 
     Private Sub Format_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim dpi As Integer = frmMenu.DPI(88)
+        Dim dpi As Integer = frmMenu.DPI(frmMenu.LOGPIXELSX)
         ' A zero dpi counts as False, which also keeps the division below from running with zero.
         If dpi Then
             Dim f As Font
@@ -72,7 +72,7 @@ Public Class frmFormat
             For j = 0 To i
                 ' This scales each font by 96/dpi; for example, at dpi 120 a size of 8.25 becomes
                 ' 8.25 - 8.25/120*24 = 6.6.
-                f = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - Me.Controls(j).Font.Size / dpi * (dpi - 96))
+                f = New Font(Me.Controls(j).Font.FontFamily, Me.Controls(j).Font.Size - Me.Controls(j).Font.Size / dpi * (dpi - frmMenu.SmallFont))
                 Me.Controls(j).Font = f
 
             Next
