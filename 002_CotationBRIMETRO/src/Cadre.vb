@@ -22,7 +22,6 @@ Public Class Cadre
     Private Sub Cadre1_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         Dim HeightPageInfo As Decimal = 7.7D
         Dim HeightChiffreInfo As Decimal = 7.7D
-        Dim Recalc = New Decimal(0)
         Dim HeightDetail = New Decimal(0)
 
         srpSommaire.CanShrink = False

@@ -18,7 +18,6 @@ Module CalculManager
         ' This filter leaves emptied deposits out when choosing where to withdraw.
         Dim ChoixDepot As String = "Montant <> 0"
         Dim DepotsEpuises As Boolean = False
-        Dim ChiffreImplique(4) As Boolean
         Dim IDChiffre As Integer = 0
 
         'Suppression des chiffres de la base de données
@@ -188,7 +187,7 @@ Module CalculManager
                         End If
 
                         'On vérifie si le jour correspond au jour du 1er juillet et si la fréquence du versement correspond à la sélection
-                        If Calcul.Versement > 0 And DateTemp.Day = Info.DateVers.Day And CBool(IIf(MaxBoucle = 1, IIf(DateTemp.Month = Info.DateVers.Month, True, False), True)) Then
+                        If Calcul.Versement > 0 And DateTemp.Day = Info.DateVers.Day And CBool(IIf(MaxBoucle = 1, DateTemp.Month = Info.DateVers.Month, True)) Then
                             'Obtenir les versements annuels à demander
                             Dim Versement As Decimal = Calcul.Versement
                             DepotAcco = 0
@@ -208,8 +207,6 @@ Module CalculManager
                             End If
 
                             Dim CertIns As DataRow()
-                            CertIns = Nothing
-
                             CertIns = Calcul.InfoCert.Select(ChoixDepot, TriDepot)
                             ' Once no deposit is left this flag is never reset. Every later
                             ' withdrawal then runs with a zero deposit and draws only on CIQ.
@@ -239,7 +236,6 @@ Module CalculManager
                                     DateEmission = CDate(RowT.Item("Emission"))
                                     TauxInte = CDec(RowT.Item("Taux"))
                                     NoCert = RowT.Item("NoCert")
-                                    RowT = Nothing
                                 End If
 
                                 If MontantVers > 0 Then
@@ -291,9 +287,8 @@ Module CalculManager
 
                                 'Écrire le nouveau montant dans la Table InfoCert
                                 Depot = Math.Max(0, Depot - RetraitSolde - AjoutSolde)
-                                ' Decimal Nothing is zero, so the starting CIQ offsets only the
-                                ' first deposit drawn.
-                                CIQDebut = Nothing
+                                ' The starting CIQ offsets only the first deposit drawn.
+                                CIQDebut = 0
                                 TotalInte1Jul = TotalInte1Jul + MontantInte1Jul + DepotAcco
                                 If Not DepotsEpuises Then
                                     ' The rows returned by Select belong to InfoCert, so this
@@ -389,7 +384,7 @@ Module CalculManager
             Dim ValeurMin As Decimal = Math.Round((CIQ * FacteurMin) / Facteur, 2)
             Dim ValeurMax As Decimal
             If Info.TypeProduit = TypeProduitID.BRIMETRO Then
-                ValeurMax = Nothing
+                ValeurMax = 0
             Else
                 ValeurMax = Math.Round((CIQ * FacteurMax) / Facteur, 2)
             End If
@@ -426,8 +421,7 @@ Module CalculManager
     Private Function CalculAge(ByVal DDN As Date, ByVal DateFin As Date) As Integer
         ' This is the age reached during the previous calendar year, one less than the difference
         ' in years.
-        Dim Age As Integer = (DateFin.Year - DDN.Year) - 1
-        Return Age
+        Return (DateFin.Year - DDN.Year) - 1
     End Function
 
     ''' <summary>

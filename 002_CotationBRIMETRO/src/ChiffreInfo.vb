@@ -6,9 +6,8 @@ Partial Public Class ChiffreInfo
     Private Sub ChiffreInfo_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         frmMenu.ProgBarRapport.Value = 70
 
-        Dim sSuffixe As String = ""
         ' Uses the same frequency as the field choice below, so headings match amounts.
-        sSuffixe = IIf(InfoDonnees.Frequence = FrequenceID.Annuelle, " (annuel)", " (mensuel)").ToString
+        Dim sSuffixe As String = IIf(InfoDonnees.Frequence = FrequenceID.Annuelle, " (annuel)", " (mensuel)").ToString
         lblVers.Text &= sSuffixe
         lblMin.Text &= sSuffixe
         lblMax.Text &= sSuffixe

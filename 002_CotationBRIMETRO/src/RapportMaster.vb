@@ -33,7 +33,6 @@ Public Class RapportMaster
 
         'surpassement hauteur
         Dim HauteurActuelle As Decimal = 0.0
-        Dim InSurpassement As Boolean = False
 
         srpAssure0.CanShrink = False
 

@@ -44,8 +44,7 @@ Public Class Updater
             updateStream.Close()
         Catch ex As Exception
             Texte = "Impossible de mettre à jour le fichier components.xml.  (Raison: " & ex.Message & ")"
-            Dim myException As New UpdaterException(Texte)
-            Throw myException
+            Throw New UpdaterException(Texte)
         End Try
     End Sub
 
@@ -75,7 +74,6 @@ Public Class Updater
 
     Private Function downloadFile(ByVal pUrl As String, Optional ByVal pFilename As String = Nothing) As String
         Try
-            Dim wClient As New WebClient()
             If pFilename Is Nothing Then
                 pFilename = Path.GetTempFileName()
             End If
@@ -84,8 +82,7 @@ Public Class Updater
             Return pFilename
         Catch ex As WebException
             Texte = ex.Message & " (Raison: " & ex.Status.ToString() & ")"
-            Dim myException As New UpdaterException(Texte)
-            Throw myException
+            Throw New UpdaterException(Texte)
         End Try
     End Function
 

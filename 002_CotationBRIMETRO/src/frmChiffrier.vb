@@ -28,8 +28,8 @@ Public Class frmChiffrier
         DataGridView1.DataSource = Nothing
 
         Dim ds As New DataSet
-        Dim da As New SqlCeDataAdapter
-        Dim cmd1 As New SqlCeCommand, cmd3 As SqlCeCommand
+        Dim da As SqlCeDataAdapter
+        Dim cmd1, cmd3 As SqlCeCommand
         Dim i, y As Integer : y = 0
         Dim StrColonne, qry As String
         Dim reader As SqlCeDataReader
@@ -66,7 +66,6 @@ Public Class frmChiffrier
                 y = y + 1
             End If
         Next
-        dtbl = Nothing
 
         da = New SqlCeDataAdapter(DeterminerColonne(), MenuManager.connection)
         da.Fill(ds, "Chiffrier")
@@ -112,7 +111,7 @@ Public Class frmChiffrier
         Dim ds As New DataSet
         Dim da As SqlCeDataAdapter
         Dim qry As String
-        Dim i, y As Integer : y = 0
+        Dim i As Integer
 
         qry = "SELECT * FROM Chiffrier_Menu ORDER BY Indice"
         da = New SqlCeDataAdapter(qry, MenuManager.connection)
@@ -139,7 +138,7 @@ Public Class frmChiffrier
     ''' </summary>
     Private Sub FaireMiseEnPage()
 
-        Dim cmd2 As New SqlCeCommand
+        Dim cmd2 As SqlCeCommand
         Dim reader2 As SqlCeDataReader
         Dim StrColonne2 As String
         Dim qry2 As String

@@ -63,7 +63,7 @@ Partial Public Class frmMenu
                         ' Past the 30-day limit the date is clamped to the limit, or to the 28th
                         ' before it, instead of restored, so Emission is updated and the payment
                         ' recalculated.
-                        CType(sender, NouveauDateTimePicker.DateTimePicker).Value = DateSerial(Now.AddDays(30).Year, Now.AddDays(30).Month, Math.Min(Now.AddDays(30).Day, 28))
+                        CTRL.Value = DateSerial(Now.AddDays(30).Year, Now.AddDays(30).Month, Math.Min(Now.AddDays(30).Day, 28))
                         InfoDonnees.Emission = CTRL.Value
                         EffectueDebutVers = True
                         CTRL.Focus()
@@ -71,7 +71,7 @@ Partial Public Class frmMenu
                         MsgBox("L'émission du contrat doit se faire avant ou la journée du 28.", vbExclamation + vbOKOnly)
                         ' Day 28 exists in every month, so this DateSerial never rolls into the
                         ' next month.
-                        CType(sender, NouveauDateTimePicker.DateTimePicker).Value = DateSerial(CTRL.Value.Year, CTRL.Value.Month, 28)
+                        CTRL.Value = DateSerial(CTRL.Value.Year, CTRL.Value.Month, 28)
                         ' From the 29th of this month on, that 28th is past: the next 1st is the
                         ' first day allowed.
                         If CTRL.Value < Now.Date And Not Interne Then CTRL.Value = DateSerial(CTRL.Value.Year, CTRL.Value.Month + 1, 1)
@@ -419,7 +419,7 @@ Partial Public Class frmMenu
             End If
         End If
         ' Virgule is False only when this key was accepted as the separator.
-        If Not Char.IsNumber(e.KeyChar) And e.KeyChar <> CType(ChrW(Keys.Back), Char) And Virgule Then
+        If Not Char.IsNumber(e.KeyChar) And e.KeyChar <> ChrW(Keys.Back) And Virgule Then
             e.Handled = True 'Rejette la saisie
         End If
     End Sub

@@ -209,15 +209,15 @@ Partial Public Class frmMenu
         ' flag set.
         enCours = True
         ' The payment type controls are enabled only for the FRV product.
-        RendreUtilisable(MenuManager.ControleID.TypeVers, IIf(InfoDonnees.TypeProduit = MenuManager.TypeProduitID.FRV, True, False), 0, False)
+        RendreUtilisable(MenuManager.ControleID.TypeVers, InfoDonnees.TypeProduit = MenuManager.TypeProduitID.FRV, 0, False)
 
         enCours = True
-        RendreUtilisable(MenuManager.ControleID.Rente, IIf(InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie, True, False), 0, False)
+        RendreUtilisable(MenuManager.ControleID.Rente, InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie, 0, False)
         enCours = True
-        RendreUtilisable(MenuManager.ControleID.Index, IIf(InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie, True, False), 0, False)
+        RendreUtilisable(MenuManager.ControleID.Index, InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie, 0, False)
         ' The indexation rate is enabled only when payments are specified and indexation is
         ' checked.
-        RendreUtilisable(MenuManager.ControleID.Taux_Index, IIf(InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie And InfoDonnees.Index, True, False), 0, False)
+        RendreUtilisable(MenuManager.ControleID.Taux_Index, InfoDonnees.TypeVers = MenuManager.TypeVersID.Specifie And InfoDonnees.Index, 0, False)
 
         dtpEmission.Value = InfoDonnees.Emission
 
@@ -233,7 +233,7 @@ Partial Public Class frmMenu
         ' Slots 1 to 6 are handled together. The last argument tells each slot whether the
         ' variable deposit (slot 6) is selected.
         For I As Integer = 1 To 6
-            RendreUtilisable(MenuManager.ControleID.Depot, InfoDonnees.Depot_Cond.Item(I), I, IIf(InfoDonnees.Depot_Cond.Item(6), True, False))
+            RendreUtilisable(MenuManager.ControleID.Depot, InfoDonnees.Depot_Cond.Item(I), I, InfoDonnees.Depot_Cond.Item(6))
         Next
 
         ' The total is recalculated before it is formatted into the text box.

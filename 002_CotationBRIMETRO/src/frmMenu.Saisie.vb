@@ -188,7 +188,7 @@ Partial Public Class frmMenu
                 If Index = 6 Then
                     'Dans le cas du CP (var), activer la rente brute.
                     For i As Integer = 1 To 5
-                        RendreUtilisable(ControleID.Depot, InfoDonnees.Depot_Cond(i), i, CType(IIf(InfoDonnees.Depot_Cond(6), True, False), Boolean))
+                        RendreUtilisable(ControleID.Depot, InfoDonnees.Depot_Cond(i), i, InfoDonnees.Depot_Cond(6))
                     Next
                 End If
         End Select
@@ -263,19 +263,19 @@ Partial Public Class frmMenu
             ' with Bande1 at 100 000 and Bande2 at 250 000, a total of 150 000 adds TauxBande1. A
             ' total below BandeDebut or above 10 000 000 matches no case and leaves the adjustment
             ' at 0.
-            Case CType(InfoTaux.BandeDebut, Long) To CType(InfoTaux.Bande1 - 1, Long)      'Bande0
+            Case InfoTaux.BandeDebut To InfoTaux.Bande1 - 1      'Bande0
                 AjustementTaux = 0
-            Case CType(InfoTaux.Bande1, Long) To CType(InfoTaux.Bande2 - 1, Long)           'Bande1
+            Case InfoTaux.Bande1 To InfoTaux.Bande2 - 1           'Bande1
                 AjustementTaux = InfoTaux.TauxBande1
-            Case CType(InfoTaux.Bande2, Long) To CType(InfoTaux.Bande3 - 1, Long)           'Bande2
+            Case InfoTaux.Bande2 To InfoTaux.Bande3 - 1           'Bande2
                 AjustementTaux = InfoTaux.TauxBande2
-            Case CType(InfoTaux.Bande3, Long) To CType(InfoTaux.Bande4 - 1, Long)           'Bande3
+            Case InfoTaux.Bande3 To InfoTaux.Bande4 - 1           'Bande3
                 AjustementTaux = InfoTaux.TauxBande3
-            Case CType(InfoTaux.Bande4, Long) To InfoTaux.BandeFin       'Bande4
+            Case InfoTaux.Bande4 To InfoTaux.BandeFin       'Bande4
                 AjustementTaux = InfoTaux.TauxBande4
             ' BandeFin itself is already caught by the Bande4 case, and totals above it up to 10
             ' 000 000 keep the Bande4 rate.
-            Case CType(InfoTaux.BandeFin, Long) To 10000000   'Ici, cas où supérieur à la bande4
+            Case InfoTaux.BandeFin To 10000000   'Ici, cas où supérieur à la bande4
                 AjustementTaux = InfoTaux.TauxBande4
         End Select
 
@@ -340,11 +340,11 @@ Partial Public Class frmMenu
 
                 InfoDonnees.TypeProduit = CType(cboInfo.SelectedIndex, TypeProduitID)
                 'Rendre utilisable FRR Production.
-                RendreUtilisable(ControleID.TypeVers, CType(IIf(InfoDonnees.TypeProduit = TypeProduitID.FRV, True, False), Boolean), 0, False) 'Passer True
-                RendreUtilisable(ControleID.Rente, CType(IIf(InfoDonnees.TypeVers = TypeVersID.Specifie, True, False), Boolean), 0, False) 'Passer True
-                RendreUtilisable(ControleID.Index, CType(IIf(InfoDonnees.TypeVers = TypeVersID.Specifie, True, False), Boolean), 0, False)         'Passer True
+                RendreUtilisable(ControleID.TypeVers, InfoDonnees.TypeProduit = TypeProduitID.FRV, 0, False) 'Passer True
+                RendreUtilisable(ControleID.Rente, InfoDonnees.TypeVers = TypeVersID.Specifie, 0, False) 'Passer True
+                RendreUtilisable(ControleID.Index, InfoDonnees.TypeVers = TypeVersID.Specifie, 0, False)         'Passer True
                 ' The indexation rate needs both a specified payment and the index box checked.
-                RendreUtilisable(ControleID.Taux_Index, CType(IIf(CBool(InfoDonnees.TypeVers = TypeVersID.Specifie And InfoDonnees.Index = True), True, False), Boolean), 0, False)
+                RendreUtilisable(ControleID.Taux_Index, InfoDonnees.TypeVers = TypeVersID.Specifie And InfoDonnees.Index = True, 0, False)
                 'Faire le calcul de la rente puisque la variable de calcul est changer.
                 CalculerRente(True)
             Case "cboFrequence"
@@ -367,9 +367,9 @@ Partial Public Class frmMenu
             Case "cboTypeVers" 'Rente Min / Rente Spéc
                 InfoDonnees.TypeVers = CType(cboInfo.SelectedIndex, TypeVersID)
                 'Rendre utilisable description.
-                RendreUtilisable(ControleID.Rente, CType(IIf(InfoDonnees.TypeVers = TypeVersID.Specifie, True, False), Boolean), 0, False)
-                RendreUtilisable(ControleID.Index, CType(IIf(InfoDonnees.TypeVers = TypeVersID.Specifie, True, False), Boolean), 0, False)         'Passer True
-                RendreUtilisable(ControleID.Taux_Index, CType(IIf(CBool(InfoDonnees.TypeVers = TypeVersID.Specifie And InfoDonnees.Index = True), True, False), Boolean), 0, False)
+                RendreUtilisable(ControleID.Rente, InfoDonnees.TypeVers = TypeVersID.Specifie, 0, False)
+                RendreUtilisable(ControleID.Index, InfoDonnees.TypeVers = TypeVersID.Specifie, 0, False)         'Passer True
+                RendreUtilisable(ControleID.Taux_Index, InfoDonnees.TypeVers = TypeVersID.Specifie And InfoDonnees.Index = True, 0, False)
                 'Faire le calcul de la rente puisque la variable de calcul est changer.
                 CalculerRente(True)
         End Select
