@@ -16,7 +16,7 @@ namespace InstallNewVersion
 			{
 				// install new app version &
 				// copy server's files in dest folder
-				installNewVersion(CmdArgs[0].ToString(), CmdArgs[1].ToString());
+				installNewVersion(CmdArgs[0], CmdArgs[1]);
 			}
 		}
 
@@ -35,24 +35,21 @@ namespace InstallNewVersion
 			{
 				System32Path = Operators.ConcatenateObject(NewLateBinding.LateGet(WshShell, null, "ExpandEnvironmentStrings", new object[] {"%WINDIR%"}, null, null, null), "\\SysWOW64");
 			}
-			WshShell = null;
-			PROCESSOR_ARCHITECTURE = null;
-			object process;
-			object ThisComputerName = ".";
-			object locator = Interaction.GetObject(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("winmgmts:{impersonationLevel=impersonate}!\\\\", ThisComputerName), "\\root\\cimv2")), null);
-			process = NewLateBinding.LateGet(locator, null, "ExecQuery", new object[] {"Select * from Win32_Process WHERE Name Like 'menu%' Or Name Like 'UVUL%' Or Name Like 'Illustration%' Or Name Like 'CotationBRIMETRO%'"}, null, null, null);
+			string ThisComputerName = ".";
+			object locator = Interaction.GetObject("winmgmts:{impersonationLevel=impersonate}!\\\\" + ThisComputerName + "\\root\\cimv2", null);
+			object process = NewLateBinding.LateGet(locator, null, "ExecQuery", new object[] {"Select * from Win32_Process WHERE Name Like 'menu%' Or Name Like 'UVUL%' Or Name Like 'Illustration%' Or Name Like 'CotationBRIMETRO%'"}, null, null, null);
 			foreach (object currentProc in (IEnumerable)process)
 			{
 				NewLateBinding.LateCall(currentProc, null, "Terminate", new object[0], null, null, null, true);
 			}
 			My.MyProject.Computer.FileSystem.CopyDirectory(DirSource, DirDestination, true);
 			// copy favorite icon to virtual folder
-			object sourceIco = DirSource + "\\..\\rosace.ico";
+			string sourceIco = DirSource + "\\..\\rosace.ico";
 			DirDestination = DirDestination + "\\Menu\\favicon.ico";
-			if (System.IO.File.Exists(Conversions.ToString(sourceIco)) && !System.IO.File.Exists(DirDestination))
+			if (System.IO.File.Exists(sourceIco) && !System.IO.File.Exists(DirDestination))
 			{
 				// And path exist
-				My.MyProject.Computer.FileSystem.CopyFile(Conversions.ToString(sourceIco), DirDestination);
+				My.MyProject.Computer.FileSystem.CopyFile(sourceIco, DirDestination);
 			}
 			// copy SPR32X60.ocx to the system folder
 			DirSource = DirSource + "\\..\\SPR32X60.ocx";
@@ -63,13 +60,9 @@ namespace InstallNewVersion
 			}
 			// register SPR32X60.ocx
 			WshShell = Interaction.CreateObject("WScript.Shell", "");
-			object tCommand = "regsvr32 /s " + DirDestination;
+			string tCommand = "regsvr32 /s " + DirDestination;
 			// Run waits for regsvr32 to finish, with a hidden window
-			var arr = new object[] {tCommand, 0, true};
-			bool[] copyBack = {true, false, false};
-			NewLateBinding.LateCall(WshShell, null, "Run", arr, null, null, copyBack, true);
-			if (copyBack[0]) tCommand = arr[0];
-			WshShell = null;
+			NewLateBinding.LateCall(WshShell, null, "Run", new object[] {tCommand, 0, true}, null, null, null, true);
 		}
 	}
 }
