@@ -24,9 +24,9 @@ namespace AddShortcut
 
         public static void addShortcut(object shortcutName, object workingDirectory, object FileName, object IconFileName)
         {
-            string s = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) + ((@"\" + shortcutName) + ".lnk");
+            string linkPath = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) + ((@"\" + shortcutName) + ".lnk");
             WshShell shell = (WshShell) Activator.CreateInstance(Type.GetTypeFromCLSID(new Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")));
-            IWshShortcut shortcut = (IWshShortcut) shell.CreateShortcut(s);
+            IWshShortcut shortcut = (IWshShortcut) shell.CreateShortcut(linkPath);
             shortcut.TargetPath = workingDirectory + @"\" + FileName;
             shortcut.Arguments = "";
             shortcut.Description = Conversions.ToString(shortcutName);
