@@ -1,5 +1,3 @@
-Imports NouveauDateTimePicker
-
 Partial Public Class frmMenu
     Inherits System.Windows.Forms.Form
 

@@ -1,8 +1,6 @@
 Imports CotationBRIMETRO.MenuManager
 Imports DataDynamics.ActiveReports.Viewer
 Imports DataDynamics.ActiveReports
-Imports CotationBRIMETRO.CodeBarresManager
-Imports CotationBRIMETRO.InventaireManager
 
 Partial Public Class frmMenu
     Inherits System.Windows.Forms.Form
