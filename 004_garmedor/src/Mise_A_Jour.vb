@@ -30,7 +30,7 @@ Public Class Mise_A_Jour
 
     Private Sub Mise_A_Jour_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim Myenum As System.Collections.IEnumerator
-        Dim Value As String
+        Dim Cle As String
         Dim ValeurPosition As String
         Dim UpdateAdd As UpdateInfo
         Dim i As Integer
@@ -50,8 +50,8 @@ Public Class Mise_A_Jour
         ' table leaves the designer layout as it is.
         For i = 1 To UpdateList.Count
             Myenum.MoveNext()
-            Value = Myenum.Current
-            UpdateAdd = DirectCast(UpdateList(Value), UpdateInfo)
+            Cle = Myenum.Current
+            UpdateAdd = DirectCast(UpdateList(Cle), UpdateInfo)
             Select Case UpdateAdd.id
                 Case "frame"
                     If UpdateAdd.Faire = "TRUE" Then
